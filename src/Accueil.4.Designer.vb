@@ -1,0 +1,49 @@
+Partial Class Accueil
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ExporterVersExcelToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ExporterVersOpenOfficeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ButtonCarte As Button
+    Friend WithEvents ImporterDepuisUnFichierExcelToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ImporterDepuisOpenOfficeCalcToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem16 As ToolStripSeparator
+    Friend WithEvents ToolStripNewVersionDispo As ToolStripStatusLabel
+    Friend WithEvents ImagesParLignesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripButton4 As ToolStripButton
+    Friend WithEvents RéappliquerDerniertriMulticolonneToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents FAQToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As ToolStripSeparator
+    Friend WithEvents CompacterLaBaseDeDonnéesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As ToolStripSeparator
+    Friend WithEvents DossierBaseDeDonnéesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Button5 As Button
+    Friend WithEvents CouleurBindingSource As BindingSource
+    Friend WithEvents CouleurTableAdapter As MonnaieDBDataSetTableAdapters.CouleurTableAdapter
+    Friend WithEvents AperçuAvantImpressionToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripButton3 As ToolStripSplitButton
+    Friend WithEvents RechercheSimpleToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RechercheMulticritèreToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents IntervertirImagesAversEtReversToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As ToolStripSeparator
+    Friend WithEvents ButtonDossierAvers As Button
+    Friend WithEvents Button_Sup_Image_Avers As Button
+    Friend WithEvents ButtonDossierRevers As Button
+    Friend WithEvents Button_Sup_Image_Revers As Button
+    Friend WithEvents Button_Paste_Avers As Button
+    Friend WithEvents Button_Paste_Revers As Button
+    Friend WithEvents ContextMenuStripAvers As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem24 As ToolStripMenuItem
+    Friend WithEvents CollerLimageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SupprimerLimageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ContextMenuStripRevers As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem20 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem21 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As ToolStripMenuItem
+    Friend WithEvents IntervertirAversEtReversToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents IntervertirAversEtReversToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents Num As DataGridViewTextBoxColumn
+    Friend WithEvents NamePossession As DataGridViewCheckBoxColumn
+    Friend WithEvents NamePays As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents NameDevise As DataGridViewTextBoxColumn
+End Class

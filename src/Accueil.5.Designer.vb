@@ -1,0 +1,55 @@
+Partial Class Accueil
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NameAnnee As DataGridViewTextBoxColumn
+    Friend WithEvents DateAcquisition As DataGridViewTextBoxColumn
+    Friend WithEvents Categorie As DataGridViewTextBoxColumn
+    Friend WithEvents Particularité As DataGridViewTextBoxColumn
+    Friend WithEvents Etat As DataGridViewTextBoxColumn
+    Friend WithEvents ValeurEstime As DataGridViewTextBoxColumn
+    Friend WithEvents PrixAchat As DataGridViewTextBoxColumn
+    Friend WithEvents NameQuantite As DataGridViewTextBoxColumn
+    Friend WithEvents Epoque As DataGridViewTextBoxColumn
+    Friend WithEvents Graveur As DataGridViewTextBoxColumn
+    Friend WithEvents NAmeMatiere As DataGridViewTextBoxColumn
+    Friend WithEvents Diametre As DataGridViewTextBoxColumn
+    Friend WithEvents Poid As DataGridViewTextBoxColumn
+    Friend WithEvents Atelier As DataGridViewTextBoxColumn
+    Friend WithEvents Percee As DataGridViewCheckBoxColumn
+    Friend WithEvents NbTirage As DataGridViewTextBoxColumn
+    Friend WithEvents Classeur As DataGridViewTextBoxColumn
+    Friend WithEvents Page As DataGridViewTextBoxColumn
+    Friend WithEvents Rangee As DataGridViewTextBoxColumn
+    Friend WithEvents Position As DataGridViewTextBoxColumn
+    Friend WithEvents Personnalise As DataGridViewTextBoxColumn
+    Friend WithEvents Lien As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
+    Friend WithEvents Notes As DataGridViewTextBoxColumn
+    Friend WithEvents Num2 As DataGridViewTextBoxColumn
+    Friend WithEvents ID As DataGridViewTextBoxColumn
+    Friend WithEvents ScinderEnAversReversToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AnnulerLaDernièreOpérationAversToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AversPictureBoxTampon As PictureBox
+    Friend WithEvents ScinderEnAversReversToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents AnnulerLaDernièreOpérationReversToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ReversPictureBoxTampon As PictureBox
+    Friend WithEvents ContextMenuDrapeau As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem23 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem25 As ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip2 As ContextMenuStrip
+    Friend WithEvents SupprimerTSMenu As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem27 As ToolStripSeparator
+    Friend WithEvents DupliquerTSMenu As ToolStripMenuItem
+    Friend WithEvents DeplacerTSMenu As ToolStripMenuItem
+    Friend WithEvents TransfererTSMenu As ToolStripMenuItem
+    Friend WithEvents IDLabel As Label
+    Friend WithEvents PictureBoxSearch As PictureBox
+    Friend WithEvents TextBoxSearch As TextBox
+    Friend WithEvents GénererCatalogueToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As ToolStripSeparator
+    Friend WithEvents GénérerCatalogueHtmlToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem28 As ToolStripSeparator
+    Friend WithEvents ModificationsEnMasseToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ModificationsEnMasseToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem29 As ToolStripSeparator
+End Class
