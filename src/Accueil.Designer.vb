@@ -1475,7 +1475,6 @@ Partial Class Accueil
         '
         Me.PaysBindingSource2.DataMember = "Pays"
         Me.PaysBindingSource2.DataSource = Me.MonnaieDBDataSet
-        Me.PaysBindingSource2.Sort = "Pays"
         '
         'DevisesComboBox
         '
@@ -1499,7 +1498,6 @@ Partial Class Accueil
         '
         Me.DevisesBindingSource.DataMember = "Devises"
         Me.DevisesBindingSource.DataSource = Me.MonnaieDBDataSet
-        Me.DevisesBindingSource.Sort = "Devises"
         '
         'AnnéeTextBox
         '
@@ -3241,6 +3239,8 @@ Partial Class Accueil
         CType(Me.MonnaieDBDataSet, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PaysBindingSource2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DevisesBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PaysBindingSource2.Sort = "Pays"
+        Me.DevisesBindingSource.Sort = "Devises"
         CType(Me.MatièreBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.CouleurBindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.MonnaieDataGridView, System.ComponentModel.ISupportInitialize).EndInit()

@@ -1,0 +1,4 @@
+Public Class ChangerChemin
+    Inherits Form
+
+End Class

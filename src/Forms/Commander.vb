@@ -1,0 +1,4 @@
+Public Class Commander
+    Inherits Form
+
+End Class

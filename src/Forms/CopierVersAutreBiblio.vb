@@ -1,0 +1,4 @@
+Public Class CopierVersAutreBiblio
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class Impression
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class Msgbox_Avertissement
+    Inherits Form
+
+End Class

@@ -1,0 +1,8 @@
+Public Class ProgressionImport
+    Inherits Form
+
+    Friend ProgressBar1 As New ProgressBar()
+    Friend Lb As New Label()
+    Friend LabelPourcent As New Label()
+
+End Class

@@ -1,0 +1,4 @@
+Public Class Recap
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class RenommerCollection
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class RenumFiche
+    Inherits Form
+
+End Class

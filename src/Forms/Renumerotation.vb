@@ -1,0 +1,4 @@
+Public Class Renumerotation
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class ReparationEnCours
+    Inherits Form
+
+End Class

@@ -1,0 +1,4 @@
+Public Class Secours
+    Inherits Form
+
+End Class
