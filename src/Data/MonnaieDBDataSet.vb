@@ -1,3 +1,4 @@
+Imports System.ComponentModel
 Imports System.Data.OleDb
 
 ''' <summary>
@@ -9,6 +10,40 @@ Public Class MonnaieDBDataSet
     Inherits DataSet
 
     Public ReadOnly Monnaie, Pays, Devises, Categorie, Couleur, Etat, Matière, Sequence, Serie As DataTable
+
+    Shared Sub New()
+        TypeDescriptor.AddAttributes(GetType(DBNull), New TypeConverterAttribute(GetType(ConvertisseurValeurAbsente)))
+        TypeDescriptor.AddAttributes(GetType(Boolean), New TypeConverterAttribute(GetType(ConvertisseurCase)))
+    End Sub
+
+    ' Pour les liaisons des champs : une valeur absente (DBNull) s'affiche comme "pas d'image" ou
+    ' "case non cochée", et Possession ou Percée donne l'état de sa case.
+    Private Class ConvertisseurValeurAbsente
+        Inherits TypeConverter
+
+        Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
+            Return destinationType Is GetType(Image) OrElse destinationType Is GetType(CheckState) OrElse MyBase.CanConvertTo(context, destinationType)
+        End Function
+
+        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
+            If destinationType Is GetType(Image) Then Return Nothing
+            If destinationType Is GetType(CheckState) Then Return CheckState.Unchecked
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
+        End Function
+    End Class
+
+    Private Class ConvertisseurCase
+        Inherits BooleanConverter
+
+        Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
+            Return destinationType Is GetType(CheckState) OrElse MyBase.CanConvertTo(context, destinationType)
+        End Function
+
+        Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
+            If destinationType Is GetType(CheckState) Then Return If(CBool(value), CheckState.Checked, CheckState.Unchecked)
+            Return MyBase.ConvertTo(context, culture, value, destinationType)
+        End Function
+    End Class
 
     Public Sub New()
         DataSetName = "MonnaieDBDataSet"
