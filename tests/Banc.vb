@@ -67,12 +67,23 @@ Public Module Banc
                     Reponses.Enqueue(Sub(f) Cliquer(f, t))
                 End If
             Else
-                Reponses.Enqueue(r)
+                Dim action As [Delegate] = r
+                Reponses.Enqueue(Sub(f) action.DynamicInvoke(f))
             End If
         Next
         If Minuterie Is Nothing Then Minuterie = New Timer With {.Interval = 50}
         Minuterie.Start()
     End Sub
+
+    ''' <summary>
+    ''' Réponse pour une fenêtre de choix de fichier (ouvrir ou enregistrer) : le chemin complet est saisi puis validé.
+    ''' </summary>
+    Function Fichier(ByVal chemin As String) As Action(Of Form)
+        Return Sub(f)
+                   Controles(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = chemin
+                   Controles(f).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+               End Sub
+    End Function
 
     ''' <summary>
     ''' Clique le bouton dont le texte (sans "&amp;") est l'un des mots donnés, en français ou en anglais.
