@@ -157,6 +157,11 @@ Partial Public Class Accueil
         MonnaieDataGridView.Height = max(50, StatusStrip1.Top - MonnaieDataGridView.Top - 2)
     End Sub
 
+    ' La fenêtre s'ouvre avec les totaux de la liste dans la barre d'état.
+    Private Sub Accueil_Shown_Totaux(sender As Object, e As EventArgs) Handles Me.Shown
+        maj_total()
+    End Sub
+
     Private Sub Accueil_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         If MonnaieDataGridView IsNot Nothing Then Rresize()
     End Sub

@@ -42,6 +42,7 @@ Public Module Banc
 
     Sub Fermer()
         Reponses.Clear()
+        Repondues.Clear()
         Vus.Clear()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
@@ -100,17 +101,28 @@ Public Module Banc
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Controles(c)))
     End Function
 
+    Private ReadOnly Repondues As New List(Of Form)
+
     Private Sub Minuterie_Tick(sender As Object, e As EventArgs) Handles Minuterie.Tick
+        ' Une fenêtre refermée peut revenir (instance par défaut) : elle attend alors une nouvelle réponse.
+        Repondues.RemoveAll(Function(d) d.IsDisposed OrElse Not d.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.Visible AndAlso f.Tag IsNot "répondu" Then
+            If f.Modal AndAlso f.Visible AndAlso Not Repondues.Contains(f) Then
                 If Reponses.Count = 0 Then Exit Sub
-                f.Tag = "répondu"
-                Vus.Add(f.Text & " | " & String.Join(" ", Controles(f).OfType(Of Label)().Select(Function(l) l.Text)))
+                Repondues.Add(f)
+                Vus.Add(f.Text & " | " & TexteDe(f))
                 Reponses.Dequeue()(f)
                 Exit Sub
             End If
         Next
     End Sub
+
+    ' Le texte affiché : les étiquettes, ou le message d'une MsgBox (que Mono dessine sans étiquette).
+    Private Function TexteDe(ByVal f As Form) As String
+        Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If message IsNot Nothing Then Return CStr(message.GetValue(f))
+        Return String.Join(" ", Controles(f).OfType(Of Label)().Select(Function(l) l.Text))
+    End Function
 
     ''' <summary>
     ''' Laisse tourner la boucle de messages le temps donné (ms), pour les travaux en arrière-plan.

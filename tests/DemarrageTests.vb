@@ -16,6 +16,7 @@ Public Class DemarrageTests
         Assert.Equal(1, f.MonnaieDataGridView.RowCount)
         Assert.Equal("1", f.IDTextBox.Text)
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM Monnaie"))
+        Assert.Equal("1", f.ToolStripNbTotal.Text)
         Fermer()
     End Sub
 
