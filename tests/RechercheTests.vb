@@ -61,7 +61,7 @@ Public Class RechercheTests
         ' Rien ne correspond : le message le dit et la liste reste celle de la recherche précédente.
         Repondre("=Florin", "OK")
         f.ToolStripButton3.PerformButtonClick()
-        Assert.Contains("Recherche | ", Vus)
+        Assert.Contains("Recherche | Aucune fiche ne correspond à la recherche.", Vus)
         Assert.Equal("100 Lire", Designations(f))
 
         ' Annuler ne change rien.
@@ -116,7 +116,7 @@ Public Class RechercheTests
         Dim f As Accueil = Preparer()
         Repondre("OK")
         f.RéappliquerDerniertriMulticolonneToolStripMenuItem.PerformClick()
-        Assert.Contains("Tri | ", Vus)
+        Assert.Contains(Vus, Function(v) v.StartsWith("Tri | Aucun tri"))
 
         ' Un clic sur Désignation puis deux sur Année : Année décroissante, puis Désignation.
         For Each nom As String In {"DataGridViewTextBoxColumn1", "NameAnnee", "NameAnnee"}
