@@ -22,7 +22,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' Resizes or drags the link group, or sets the hover cursor when no gesture is running.
     ''' </summary>
-    Private Sub TextBoxLien_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxLien_MouseMove(sender As Object, e As MouseEventArgs) Handles TextBoxLien.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isResizing Then
             With TextBoxLien
@@ -65,7 +65,7 @@ Partial Public Class Accueil
     ''' Persists whatever the finished gesture changed: positions after a drag, widths after a
     ''' resize.
     ''' </summary>
-    Private Sub TextBoxLien_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TextBoxLien_MouseUp(sender As Object, e As MouseEventArgs) Handles TextBoxLien.MouseUp
         If isDragging Then
             isDragging = False
             Cursor = Cursors.Default
@@ -91,7 +91,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' Only the left button starts a drag, and only while AUTORISER_DRAG is set.
     ''' </summary>
-    Private Sub txtLien_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub txtLien_MouseDown(sender As Object, e As MouseEventArgs) Handles txtLien.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
             ' Commencer le déplacement
@@ -112,7 +112,7 @@ Partial Public Class Accueil
     ''' Moves the same three controls as TextBoxLien_MouseMove, so a drag started on either one
     ''' carries the whole group.
     ''' </summary>
-    Private Sub txtLien_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub txtLien_MouseMove(sender As Object, e As MouseEventArgs) Handles txtLien.MouseMove
         If isDragging Then
             ' Déplacement des boutonS
             txtLien.Left = e.X + txtLien.Left - offsetX
@@ -127,7 +127,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub txtLien_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub txtLien_MouseUp(sender As Object, e As MouseEventArgs) Handles txtLien.MouseUp
         If isDragging Then
             isDragging = False
             Cursor = Cursors.Default
@@ -149,7 +149,7 @@ Partial Public Class Accueil
     ''' Starts a checkbox drag and records its tick and position, so MouseUp can tell whether it
     ''' moved.
     ''' </summary>
-    Private Sub CheckBoxPossession_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPossession.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
             offsetX = e.X
@@ -163,7 +163,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPossession_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPossession.MouseMove
         If isDragging Then
             ' Raised on every move so it stays visible over the controls it passes.
             CheckBoxPossession.BringToFront()
@@ -172,7 +172,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPossession_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPossession_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPossession.MouseUp
         If isDragging Then
             isDragging = False
             Cursor = Cursors.Default
@@ -195,7 +195,7 @@ Partial Public Class Accueil
     ''' Same pattern as CheckBoxPossession: record tick and distance at press, restore the tick on
     ''' MouseUp if the distance changed.
     ''' </summary>
-    Private Sub CheckBoxPercee_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPercee.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
             isDragging = True
@@ -208,7 +208,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPercee_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPercee.MouseMove
         If isDragging Then
             CheckBoxPercee.BringToFront()
             CheckBoxPercee.Left = e.X + CheckBoxPercee.Left - offsetX
@@ -216,7 +216,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub CheckBoxPercee_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub CheckBoxPercee_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CheckBoxPercee.MouseUp
         If isDragging Then
             isDragging = False
             Cursor = Cursors.Default
@@ -333,7 +333,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' The date field has only a width resize; a drag carries Label13 and DateTimePicker1 with it.
     ''' </summary>
-    Private Sub TxtBoxDateAcq_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseDown(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
             If IsNearRightEdge(sender, e.X) Then
@@ -351,7 +351,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtBoxDateAcq_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseMove(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         If isResizing Then
             With TxtBoxDateAcq
@@ -393,7 +393,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub TxtBoxDateAcq_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub TxtBoxDateAcq_MouseUp(sender As Object, e As MouseEventArgs) Handles TxtBoxDateAcq.MouseUp
         If isDragging Then
             isDragging = False
             Cursor = Cursors.Default
@@ -416,7 +416,7 @@ Partial Public Class Accueil
     ''' Same gesture choice as the date field, but the form's cursor switches at press time as well
     ''' as on hover.
     ''' </summary>
-    Private Sub ComboBoxCategorie_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseDown(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
             ' Commencer le redimensionnement 
@@ -438,7 +438,7 @@ Partial Public Class Accueil
         End If
     End Sub
 
-    Private Sub ComboBoxCategorie_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseMove(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseMove
         If Not AUTORISER_DRAG Then Exit Sub
         With ComboBoxCategorie
             If isResizing Then
@@ -484,13 +484,13 @@ Partial Public Class Accueil
     ''' Both MouseUp and MouseLeave end the gesture. Leaving the combo therefore stops a drag or
     ''' resize and saves it at that point.
     ''' </summary>
-    Private Sub ComboBoxCategorie_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub ComboBoxCategorie_MouseUp(sender As Object, e As MouseEventArgs) Handles ComboBoxCategorie.MouseUp
         FinDragging_FinResizing_categorie()
     End Sub
     ''' <summary>
     ''' If MouseUp already cleared the flags, this call saves nothing.
     ''' </summary>
-    Private Sub ComboBoxCategorie_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub ComboBoxCategorie_MouseLeave(sender As Object, e As EventArgs) Handles ComboBoxCategorie.MouseLeave
         FinDragging_FinResizing_categorie()
     End Sub
 
