@@ -8,7 +8,7 @@ Partial Public Class Accueil
     ''' Imports the first sheet of an Excel or Calc file into the current collection. It creates one
     ''' record per row below a title row found on the first or second line of the sheet.
     ''' </summary>
-    Private Sub ImporterListeDepuisOffice()
+    Private Sub ImporterListeDepuisOffice(Optional ByVal ParExcel As Boolean = False)
 
         Dim STRAUTEUR As String = ""
         Dim STRPAYS As String = ""
@@ -136,17 +136,21 @@ Partial Public Class Accueil
             Dim objDesktop
 
             Try
-                ' Requires the OpenOffice UNO service manager through COM. IsError becomes False
-                ' when it cannot be created, which ends the import with a message.
-                objServiceManager = CreateObject("com.sun.star.ServiceManager")
-                objDesktop = objServiceManager.createInstance("com.sun.star.frame.Desktop")
+                ' Requires the OpenOffice UNO service manager, or Excel with ParExcel, through COM.
+                ' IsError becomes False when it cannot be created, which ends the import with a message.
+                If ParExcel Then
+                    objDesktop = CreateObject("Excel.Application")
+                Else
+                    objServiceManager = CreateObject("com.sun.star.ServiceManager")
+                    objDesktop = objServiceManager.createInstance("com.sun.star.frame.Desktop")
+                End If
 
             Catch excep As Exception
                 IsError = False
             End Try
 
             If IsError = False Then
-                MsgBox("Cette fonction nécessite OpenOffice Calc sur votre PC." & vbCrLf & "Vérifiez que l'application est correctement installée.")
+                MsgBox("Cette fonction nécessite " & If(ParExcel, "Microsoft Excel", "OpenOffice Calc") & " sur votre PC." & vbCrLf & "Vérifiez que l'application est correctement installée.")
                 Exit Sub
             End If
             Dim fi As New FileInfo(FichierAImporter)
@@ -157,11 +161,15 @@ Partial Public Class Accueil
             Try
                 ' The file opens in a hidden frame and only the first sheet is read. Any failure
                 ' while loading ends the import with the invalid-format message.
-                Dim oDoc = objDesktop.loadComponentFromURL("file:///" & FichierAImporter, "_blank", 0, argsx)
+                If ParExcel Then
+                    oSheet2 = New FeuilleExcelCalc(objDesktop.Workbooks.Open(FichierAImporter).Worksheets(1))
+                Else
+                    Dim oDoc = objDesktop.loadComponentFromURL("file:///" & FichierAImporter, "_blank", 0, argsx)
 
-                oDoc.CurrentController.Frame.ContainerWindow.setVisible(False)
+                    oDoc.CurrentController.Frame.ContainerWindow.setVisible(False)
 
-                oSheet2 = oDoc.Sheets.getByIndex(0)
+                    oSheet2 = oDoc.Sheets.getByIndex(0)
+                End If
             Catch ee1 As Exception
                 MsgBox("format de fichier non valide")
                 Exit Sub
