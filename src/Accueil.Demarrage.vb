@@ -157,6 +157,32 @@ Partial Public Class Accueil
         MonnaieDataGridView.Height = max(50, StatusStrip1.Top - MonnaieDataGridView.Top - 2)
     End Sub
 
+    ''' <summary>
+    ''' Valide le champ actif : sa saisie passe dans la fiche liée avant l'enregistrement (ce que fait Validate
+    ''' de Windows Forms, que Mono n'implémente pas).
+    ''' </summary>
+    Public Shadows Function Validate() As Boolean
+        If ActiveControl Is Nothing Then Return True
+        For Each liaison As Binding In ActiveControl.DataBindings
+            liaison.WriteValue()
+        Next
+        Return True
+    End Function
+
+    ' Une fiche sans valeur pour une liste (Pays, Devise…) laisse la liste vide, comme sous Windows ; Mono y
+    ' laissait le premier élément, qu'un enregistrement aurait ensuite écrit dans la fiche.
+    Private Sub Accueil_HandleCreated_Listes(sender As Object, e As EventArgs) Handles Me.HandleCreated
+        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+            For Each liaison As Binding In liste.DataBindings
+                AddHandler liaison.Format, AddressOf ListeSansValeur
+            Next
+        Next
+    End Sub
+
+    Private Sub ListeSansValeur(sender As Object, e As ConvertEventArgs)
+        If IsDBNull(e.Value) OrElse e.Value Is Nothing OrElse e.Value.ToString() = "" Then CType(CType(sender, Binding).Control, ComboBox).SelectedIndex = -1
+    End Sub
+
     ' La fenêtre s'ouvre avec les totaux de la liste dans la barre d'état.
     Private Sub Accueil_Shown_Totaux(sender As Object, e As EventArgs) Handles Me.Shown
         maj_total()

@@ -30,6 +30,10 @@ Partial Public Class Accueil
         If ETAT_DEFAUT <> "None" Then ligne("Etat") = ETAT_DEFAUT
         If DATE_DEFAUT = "O" Then ligne("DateAcquisition") = Today
         MonnaieBindingSource.EndEdit()
+        ' La liste triée replace la nouvelle fiche à son rang : elle reste la fiche courante.
+        For i As Integer = 0 To MonnaieBindingSource.Count - 1
+            If MonnaieBindingSource(i).Row Is ligne.Row Then MonnaieBindingSource.Position = i
+        Next
     End Sub
 
     ''' <summary>
