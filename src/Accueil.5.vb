@@ -9,7 +9,7 @@ Partial Public Class Accueil
     Inherits System.Windows.Forms.Form
 
     Public FrmNAV As frm_Navigateur
-    Public LIEN_VISIBLE As Boolean
+    Public LIEN_VISIBLE As Boolean = True
     Public AUTORISER_DRAG As Boolean
     Private initialPosition As Integer
     Dim currentCharIndex As Integer
@@ -363,7 +363,7 @@ Partial Public Class Accueil
         suf = Mid(str, str.Length - PosPoint + 1)
         MsgBox(suf)
     End Sub
-    Private Sub ButtonEditer_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonEditer_Click(sender As Object, e As EventArgs) Handles ButtonEditer.Click
         ' "+" is shown while the link is displayed as a label; clicking switches to the edit box,
         ' which appears only when LIEN_VISIBLE is True.
         If ButtonEditer.Text = "+" Then
@@ -386,7 +386,7 @@ Partial Public Class Accueil
 
     End Function
 
-    Private Sub TextLien_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub TextLien_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBoxLien.Validating
         ' A non-blank link goes back to label view. A blank one leaves the edit box as the only
         ' view, shown when LIEN_VISIBLE is True.
         If Not Trim(TextBoxLien.Text) = "" Then
@@ -407,7 +407,7 @@ Partial Public Class Accueil
         End If
 
     End Sub
-    Private Sub txtLien_Click(sender As Object, e As EventArgs)
+    Private Sub txtLien_Click(sender As Object, e As EventArgs) Handles txtLien.Click
         Dim DragCourant As Integer
         Dim str As String
         If AUTORISER_DRAG = True Then
@@ -433,7 +433,7 @@ Partial Public Class Accueil
             End Try
         End If
     End Sub
-    Private Sub txtLien_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txtLien_TextChanged(sender As Object, e As EventArgs) Handles txtLien.TextChanged
         ' Clearing the text changes nothing here; the blank case is handled on validation.
         If Not Trim(txtLien.Text) = "" Then
             TextBoxLien.Visible = False

@@ -70,11 +70,71 @@ Partial Public Class Accueil
                                       End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Vérifie l'activation de la version complète sur ce poste. Aucune clé n'est jamais créée ici :
+    ''' la vérification échoue toujours et la version d'évaluation reste en vigueur.
+    ''' </summary>
     Function vval() As Boolean
         Return False
     End Function
 
+    ''' <summary>
+    ''' Ouvre une adresse dans le navigateur de l'utilisateur (hors de Windows, par xdg-open).
+    ''' </summary>
     Sub LancerPageWeb3(ByVal adresse As String)
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """" & adresse & """")
+            Else
+                Process.Start(adresse)
+            End If
+        Catch ex As Exception
+            MsgBox("Impossible d'ouvrir la page " & adresse & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Navigateur")
+        End Try
+    End Sub
+
+    Private Sub ToolStripNewVersionDispo_Click(sender As Object, e As EventArgs) Handles ToolStripNewVersionDispo.Click
+        ToolStripNewVersionDispo.LinkVisited = True
+        LancerPageWeb3(ADRESSE_SITE & "telechargement.html")
+    End Sub
+
+    Private Sub ToolStripNewVersionDispo_MouseLeave(sender As Object, e As EventArgs) Handles ToolStripNewVersionDispo.MouseLeave
+        ToolStripNewVersionDispo.LinkVisited = False
+    End Sub
+
+    ''' <summary>
+    ''' Montre sur la carte le lieu de la fiche (adresse ou coordonnées GPS).
+    ''' </summary>
+    Private Sub ButtonCarte_Click(sender As Object, e As EventArgs) Handles ButtonCarte.Click
+        If Trim(TextBoxLieu.Text) = "" Then
+            MsgBox("Saisissez d'abord le lieu ou les coordonnées GPS de la pièce.", MsgBoxStyle.Information, "Carte")
+            Exit Sub
+        End If
+        LancerPageWeb3(ADRESSE_SITE & "carte.php?lieu=" & Uri.EscapeDataString(Trim(TextBoxLieu.Text)))
+    End Sub
+
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click
+        Commander.ShowDialog()
+    End Sub
+
+    Private Sub DéverrouillageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DéverrouillageToolStripMenuItem.Click
+        Deverrouillage.ShowDialog()
+    End Sub
+
+    Private Sub SommaireToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SommaireToolStripMenuItem.Click, ToolStripButton7.Click
+        LancerPageWeb3(ADRESSE_SITE & "aide.html")
+    End Sub
+
+    Private Sub FAQToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FAQToolStripMenuItem.Click
+        LancerPageWeb3(ADRESSE_SITE & "faq.html")
+    End Sub
+
+    Private Sub SupportTechniqueToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SupportTechniqueToolStripMenuItem.Click
+        LancerPageWeb3(ADRESSE_SITE & "support.html")
+    End Sub
+
+    Private Sub ÀproposdeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ÀproposdeToolStripMenuItem.Click
+        MsgBox("Ma Collection de Monnaies" & vbCrLf & "Version " & VERSION_COURANTE, MsgBoxStyle.Information, "A propos")
     End Sub
 
 End Class

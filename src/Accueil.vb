@@ -586,7 +586,7 @@ Partial Public Class Accueil
             Verif_VersionDisponible_asynchroneNEW()
         End If
         'VERIFIER SI LE SYSTEME EST EN MAINTENANCE:------------------------------------------------------------------------
-        If accespageTimeOut("https://www.editeur-exemple.example/lanc/pieces/maintenance.html", 1000) Then
+        If accespageTimeOut(ADRESSE_SITE & "maintenance.html", 1000) Then
             TEST_MAINTENANCE = True
         End If
         '-------------------------------------------------------------------------------------------------------
