@@ -111,7 +111,8 @@ Public Module Banc
                 If Reponses.Count = 0 Then Exit Sub
                 Repondues.Add(f)
                 Vus.Add(f.Text & " | " & TexteDe(f))
-                Reponses.Dequeue()(f)
+                ' La réponse s'exécute hors du minuteur, qui peut ainsi répondre à une fenêtre qu'elle ouvre.
+                f.BeginInvoke(Reponses.Dequeue(), f)
                 Exit Sub
             End If
         Next
