@@ -451,7 +451,7 @@ Partial Public Class Accueil
     Private Sub SaisirManuellementToolStripMenuItem_Click(sender As Object, e As EventArgs)
 
     End Sub
-    Private Sub QuitterToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub QuitterToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles QuitterToolStripMenuItem.Click
         Me.Close()
 
     End Sub
@@ -692,17 +692,17 @@ Partial Public Class Accueil
         End Try
         Return resultat
     End Function
-    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
         RenumFiche.ShowDialog()
     End Sub
-    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
         Renumerotation.ShowDialog()
 
     End Sub
-    Private Sub CopierDansLaVidéothèqueCouranteToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopierDansLaVidéothèqueCouranteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopierDansLaVidéothèqueCouranteToolStripMenuItem.Click
         copier_fiche()
     End Sub
-    Private Sub DéplacerDansUneAutreCollectionToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DéplacerDansUneAutreCollectionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DéplacerDansUneAutreCollectionToolStripMenuItem.Click
         CopierVersAutreBiblio.ShowDialog()
 
     End Sub
