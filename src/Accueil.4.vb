@@ -309,6 +309,7 @@ Partial Public Class Accueil
                 End If
             End If
         End If
+        DEMARRAGE = False
 
 
         Dim RAS_Flag_SAVE_IMAGE As Boolean

@@ -67,6 +67,7 @@ Partial Public Class Accueil
     ''' </summary>
     Sub copier_fiche()
         If MonnaieBindingSource.Current Is Nothing OrElse LimiteEvaluationAtteinte() Then Exit Sub
+        Validate()
         MonnaieBindingSource.EndEdit()
         Dim source As DataRow = CType(MonnaieBindingSource.Current, DataRowView).Row
         Dim copie As DataRow = MonnaieDBDataSet.Monnaie.NewRow()
@@ -81,6 +82,7 @@ Partial Public Class Accueil
 
     ' Ajoute la ligne à la collection chargée et en fait la fiche courante.
     Private Sub AjouterFiche(ByVal ligne As DataRow)
+        Validate()
         MonnaieDBDataSet.Monnaie.Rows.Add(ligne)
         MonnaieBindingSource.Position = MonnaieBindingSource.Find("ID", ligne("ID"))
     End Sub
@@ -125,6 +127,19 @@ Partial Public Class Accueil
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Valide le champ en cours de saisie : sa valeur passe dans la fiche avant que SaveEnregistrement écrive la base
+    ''' (sous Mono, ContainerControl.Validate ne le fait pas).
+    ''' </summary>
+    Public Shadows Function Validate() As Boolean
+        If ActiveControl IsNot Nothing Then
+            For Each liaison As Binding In ActiveControl.DataBindings
+                liaison.WriteValue()
+            Next
+        End If
+        Return MyBase.Validate()
+    End Function
 
     Private Sub NouveauToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NouveauToolStripMenuItem.Click, BindingNavigatorAddNewItem.Click
         NouvelEnregistrement()

@@ -36,7 +36,11 @@ Public Class FichesTests
         f.SupprimerTSMenu.PerformClick()
         Assert.Equal(1, Nb("SELECT COUNT(*) FROM Monnaie WHERE Seq = 1 AND ID = 2"))
 
+        ' Le champ en cours de saisie est enregistré avant de passer à la nouvelle fiche.
+        f.Valeur_facialeTextBox.Focus()
+        f.Valeur_facialeTextBox.Text = "5 francs"
         f.NouveauToolStripMenuItem.PerformClick()
+        Assert.Equal("5 francs", Lire("SELECT [Val faciale] FROM Monnaie WHERE Seq = 1"))
         f.BindingNavigatorAddNewItem.PerformClick()
         Assert.Equal(3, Nb("SELECT COUNT(*) FROM Monnaie WHERE COL_TYPE = 'Collection Demo'"))
         Assert.Equal(3, Nb("SELECT MAX(Seq) FROM Monnaie"))

@@ -40,6 +40,7 @@ Public Class CopierVersAutreBiblio
 
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
         Dim cible As String = ComboBoxCollection.Text
+        Accueil.Validate()
         Accueil.MonnaieBindingSource.EndEdit()
         Dim ligne As DataRow = CType(Accueil.MonnaieBindingSource.Current, DataRowView).Row
         Dim numero As Integer = CInt(Accueil.MonnaieTableAdapter.ScalarQuery(cible)) + 1
