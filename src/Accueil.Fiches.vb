@@ -93,7 +93,7 @@ Partial Public Class Accueil
     ''' </summary>
     Sub FicheRetiree()
         MonnaieTableAdapter.Update(MonnaieDBDataSet.Monnaie)
-        If MonnaieDataGridView.RowCount = 0 Then NouvelEnregistrement()
+        If MonnaieTableAdapter.CountCollecType(NOM_COLLEC_COURANTE) = 0 Then NouvelEnregistrement()
         SaveEnregistrement()
     End Sub
 

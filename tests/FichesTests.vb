@@ -52,7 +52,12 @@ Public Class FichesTests
         f.NotesTextBox.Text = "Belle pièce"
         f.PrixAchatTextBox.Text = "12"
         Assert.StartsWith("12", f.ToolStripPrixTotal.Text)
+        ' Un pays nouveau, saisi dans sa liste, rejoint la table Pays à l'enregistrement.
+        f.PaysComboBox.Focus()
+        f.PaysComboBox.Text = "Atlantide"
         f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.Equal(1, Nb("SELECT COUNT(*) FROM Pays WHERE Pays = 'Atlantide'"))
+        Assert.Equal("Atlantide", Lire("SELECT Pays FROM Monnaie WHERE Seq = 3"))
         Assert.Equal("1900", Lire("SELECT [Année] FROM Monnaie WHERE Seq = 3"))
         Assert.Equal("Belle pièce", Lire("SELECT Notes FROM Monnaie WHERE Seq = 3"))
 
