@@ -42,7 +42,6 @@ Public Module Banc
 
     Sub Fermer()
         Reponses.Clear()
-        Repondues.Clear()
         Vus.Clear()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
@@ -101,18 +100,15 @@ Public Module Banc
         Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Controles(c)))
     End Function
 
-    Private ReadOnly Repondues As New List(Of Form)
-
     Private Sub Minuterie_Tick(sender As Object, e As EventArgs) Handles Minuterie.Tick
-        ' Une fenêtre refermée peut revenir (instance par défaut) : elle attend alors une nouvelle réponse.
-        Repondues.RemoveAll(Function(d) d.IsDisposed OrElse Not d.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Modal AndAlso f.Visible AndAlso Not Repondues.Contains(f) Then
+            If f.Modal AndAlso f.Visible AndAlso f.Tag IsNot "répondu" Then
                 If Reponses.Count = 0 Then Exit Sub
-                Repondues.Add(f)
+                f.Tag = "répondu"
+                ' Une fenêtre refermée peut revenir (instance par défaut) : elle attend alors une nouvelle réponse.
+                AddHandler f.VisibleChanged, Sub() If Not f.Visible Then f.Tag = Nothing
                 Vus.Add(f.Text & " | " & TexteDe(f))
-                ' La réponse s'exécute hors du minuteur, qui peut ainsi répondre à une fenêtre qu'elle ouvre.
-                f.BeginInvoke(Reponses.Dequeue(), f)
+                Reponses.Dequeue()(f)
                 Exit Sub
             End If
         Next
