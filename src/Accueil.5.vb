@@ -332,7 +332,7 @@ Partial Public Class Accueil
     Private Sub ImprimerLesFichesDeLaListeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
         ImpressionMultiple()
     End Sub
-    Private Sub RenommerUneCollectionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub RenommerUneCollectionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RenommerUneCollectionToolStripMenuItem.Click
         RenommerCollection.ShowDialog()
 
     End Sub
