@@ -100,6 +100,8 @@ Partial Public Class Accueil
                     Hauteur_Max_Image = 0
                     x_Marge_Gauche = PaperWidth / 2
                 End If
+                ' Sans pays ni époque, les rangées suivantes commencent là, sous les images.
+                from_y = Hauteur_Max_Image + 130
 
 
                 Dim Lib_Ident As String
