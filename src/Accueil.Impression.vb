@@ -1,9 +1,139 @@
+Imports System.Drawing.Printing
+
 Partial Public Class Accueil
 
+    ' Vrai pendant l'impression des fiches de la liste : chaque fiche finie, la suivante est prise.
+    Private IMPRESSION_LISTE As Boolean
+    ' Tableau : première colonne de la page en cours et prochaine ligne à imprimer.
+    Private colonneTableau, ligneTableau As Integer
+
+    ''' <summary>
+    ''' Imprime la fiche courante (pDoc_PrintPage) par l'aperçu, d'où elle part à l'imprimante.
+    ''' </summary>
     Sub ImpressionUnitaire()
+        Apercu(pDoc)
     End Sub
 
+    ''' <summary>
+    ''' Imprime la fiche de chaque enregistrement de la liste, dans son ordre ; la fiche courante reste la même.
+    ''' </summary>
     Sub ImpressionMultiple()
+        If MonnaieBindingSource.Count = 0 Then Exit Sub
+        Dim position As Integer = MonnaieBindingSource.Position
+        IMPRESSION_LISTE = True
+        ' Ajouté après pDoc_PrintPage (Handles), il passe après lui sur chaque page.
+        AddHandler pDoc.PrintPage, AddressOf FicheSuivante
+        Try
+            Apercu(pDoc)
+        Finally
+            RemoveHandler pDoc.PrintPage, AddressOf FicheSuivante
+            IMPRESSION_LISTE = False
+            MonnaieBindingSource.Position = position
+        End Try
+    End Sub
+
+    ' pPreview sert aux fiches et au tableau ; lui donner le document refait l'aperçu.
+    Private Sub Apercu(ByVal document As PrintDocument)
+        pPreview.Document = document
+        pPreview.ShowDialog()
+    End Sub
+
+    Private Sub pDoc_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles pDoc.BeginPrint
+        currentCharIndex = 0
+        If IMPRESSION_LISTE Then MonnaieBindingSource.Position = 0
+    End Sub
+
+    ' pDoc_PrintPage lit la fiche dans les champs de la fenêtre : la fiche finie (notes comprises), la
+    ' position passe à la suivante, dont la fiche est la page suivante.
+    Private Sub FicheSuivante(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        If Not e.HasMorePages AndAlso MonnaieBindingSource.Position < MonnaieBindingSource.Count - 1 Then
+            MonnaieBindingSource.Position += 1
+            e.HasMorePages = True
+        End If
+    End Sub
+
+    Private Sub AperçuAvantImpressionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AperçuAvantImpressionToolStripMenuItem.Click
+        Apercu(MyPrintDocument)
+    End Sub
+
+    ' Sous Mono, l'aperçu laisse le document sur son propre contrôleur : le contrôleur standard est remis
+    ' pour que l'impression parte à l'imprimante par défaut.
+    Private Sub ImprimerToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ImprimerToolStripMenuItem.Click
+        Try
+            psd.Document = MyPrintDocument
+            If psd.ShowDialog() <> DialogResult.OK Then Exit Sub
+            MyPrintDocument.PrintController = New StandardPrintController
+            MyPrintDocument.Print()
+        Catch ex As Exception
+            MsgBox("Impression impossible : " & ex.Message, MsgBoxStyle.Exclamation, "Imprimer le tableau")
+        End Try
+    End Sub
+
+    Private Sub MyPrintDocument_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles MyPrintDocument.BeginPrint
+        colonneTableau = 0
+        ligneTableau = 0
+    End Sub
+
+    ''' <summary>
+    ''' Le tableau : les colonnes visibles de la liste sous leurs en-têtes, autant de lignes que la page en
+    ''' tient. Les colonnes qui dépassent la largeur de la page suivent, avec toutes les lignes, sur d'autres pages.
+    ''' </summary>
+    Private Sub MyPrintDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles MyPrintDocument.PrintPage
+        Dim zone As Rectangle = e.MarginBounds
+        Dim colonnes As List(Of DataGridViewColumn) = MonnaieDataGridView.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+        ' Les lignes liées à une fiche : la grille de Mono en montre parfois d'autres, vides.
+        Dim lignes As List(Of DataGridViewRow) = MonnaieDataGridView.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.DataBoundItem IsNot Nothing).ToList()
+        If colonnes.Count = 0 Then Exit Sub
+
+        ' Colonnes de cette page : au moins une, puis tant qu'elles tiennent dans la largeur.
+        Dim largeurs As List(Of Integer) = colonnes.Select(Function(c) Math.Min(c.Width, zone.Width)).ToList()
+        Dim derniere As Integer = colonneTableau
+        Dim largeur As Integer = largeurs(derniere)
+        While derniere + 1 < colonnes.Count AndAlso largeur + largeurs(derniere + 1) <= zone.Width
+            derniere += 1
+            largeur += largeurs(derniere)
+        End While
+
+        Dim policeEntete As Font = MonnaieDataGridView.ColumnHeadersDefaultCellStyle.Font
+        Dim police As Font = MonnaieDataGridView.DefaultCellStyle.Font
+        Dim hauteur As Single = policeEntete.GetHeight(e.Graphics) + 4
+        Dim y As Single = zone.Top
+        Dim x As Single = zone.Left
+        For i As Integer = colonneTableau To derniere
+            CelluleTableau(e.Graphics, colonnes(i).HeaderText, policeEntete, Brushes.LightGray, New RectangleF(x, y, largeurs(i), hauteur))
+            x += largeurs(i)
+        Next
+        y += hauteur
+
+        While ligneTableau < lignes.Count AndAlso y + hauteur <= zone.Bottom
+            x = zone.Left
+            For i As Integer = colonneTableau To derniere
+                Dim cellule As DataGridViewCell = lignes(ligneTableau).Cells(colonnes(i).Index)
+                Dim texte As String
+                If TypeOf colonnes(i) Is DataGridViewCheckBoxColumn Then
+                    texte = If(Not IsDBNull(cellule.Value) AndAlso CBool(cellule.Value), "Oui", "Non")
+                Else
+                    texte = Convert.ToString(cellule.FormattedValue)
+                End If
+                CelluleTableau(e.Graphics, texte, police, Nothing, New RectangleF(x, y, largeurs(i), hauteur))
+                x += largeurs(i)
+            Next
+            ligneTableau += 1
+            y += hauteur
+        End While
+
+        If ligneTableau >= lignes.Count Then
+            ligneTableau = 0
+            colonneTableau = derniere + 1
+        End If
+        e.HasMorePages = colonneTableau < colonnes.Count
+    End Sub
+
+    Private Sub CelluleTableau(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal fond As Brush, ByVal cadre As RectangleF)
+        If fond IsNot Nothing Then g.FillRectangle(fond, cadre)
+        g.DrawRectangle(Pens.Gray, cadre.X, cadre.Y, cadre.Width, cadre.Height)
+        Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap}
+        g.DrawString(Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), format)
     End Sub
 
 End Class
