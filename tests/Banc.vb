@@ -46,7 +46,14 @@ Public Module Banc
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
-        Global.Collec.My.MyProject.Forms.Accueil = Nothing
+        ' Les instances par défaut (Accueil et ses dialogues) sont libérées ici, pas par le ramasse-miettes.
+        Dim formes As Object = Global.Collec.My.MyProject.Forms
+        For Each champ As Reflection.FieldInfo In formes.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+            If GetType(Form).IsAssignableFrom(champ.FieldType) AndAlso champ.GetValue(formes) IsNot Nothing Then
+                CType(champ.GetValue(formes), Form).Dispose()
+                champ.SetValue(formes, Nothing)
+            End If
+        Next
     End Sub
 
     ''' <summary>

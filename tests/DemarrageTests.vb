@@ -20,4 +20,21 @@ Public Class DemarrageTests
         Fermer()
     End Sub
 
+    <Fact>
+    Public Sub Une_fiche_sans_valeurs_s_affiche_sans_erreur_et_la_saisie_s_enregistre()
+        Dim f As Accueil = Demarrer()
+        f.ExecuterSQL("INSERT INTO Monnaie (Seq, COL_TYPE) VALUES (?, ?)", 2, "Collection Demo")
+        f = Demarrer(neuf:=False)
+        f.MonnaieBindingSource.Position = 1
+        Assert.Equal("2", f.IDTextBox.Text)
+        Assert.False(f.CheckBoxPossession.Checked)
+        Assert.Equal(-1, f.PaysComboBox.SelectedIndex)
+        f.Valeur_facialeTextBox.Select()
+        f.Valeur_facialeTextBox.Text = "10 francs"
+        f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.Equal("10 francs", Lire("SELECT [Val faciale] FROM Monnaie WHERE Seq = 2"))
+        Assert.True(IsDBNull(Lire("SELECT Pays FROM Monnaie WHERE Seq = 2")))
+        Fermer()
+    End Sub
+
 End Class

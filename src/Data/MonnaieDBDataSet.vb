@@ -17,17 +17,18 @@ Public Class MonnaieDBDataSet
     End Sub
 
     ' Pour les liaisons des champs : une valeur absente (DBNull) s'affiche comme "pas d'image" ou
-    ' "case non cochée", et Possession ou Percée donne l'état de sa case.
+    ' "case non cochée" (état ou coche), et Possession ou Percée donne l'état de sa case.
     Private Class ConvertisseurValeurAbsente
         Inherits TypeConverter
 
         Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
-            Return destinationType Is GetType(Image) OrElse destinationType Is GetType(CheckState) OrElse MyBase.CanConvertTo(context, destinationType)
+            Return destinationType Is GetType(Image) OrElse destinationType Is GetType(CheckState) OrElse destinationType Is GetType(Boolean) OrElse MyBase.CanConvertTo(context, destinationType)
         End Function
 
         Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
             If destinationType Is GetType(Image) Then Return Nothing
             If destinationType Is GetType(CheckState) Then Return CheckState.Unchecked
+            If destinationType Is GetType(Boolean) Then Return False
             Return MyBase.ConvertTo(context, culture, value, destinationType)
         End Function
     End Class
