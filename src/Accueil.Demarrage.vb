@@ -74,7 +74,7 @@ Partial Public Class Accueil
     ''' Ajoute à Monnaie les champs des versions récentes qu'une base plus ancienne n'a pas encore.
     ''' </summary>
     Sub NouveauxChamps()
-        For Each champ As String In New String() {"Num2 BIT", "Perso5 TEXT(255)", "Perso6 TEXT(255)"}
+        For Each champ As String In New String() {"Num2 INTEGER", "Perso5 TEXT(255)", "Perso6 TEXT(255)"}
             Try
                 ExecuterSQL("ALTER TABLE Monnaie ADD COLUMN " & champ)
             Catch ex As Exception

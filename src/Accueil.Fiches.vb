@@ -13,7 +13,7 @@ Partial Public Class Accueil
         ligne("Qtite") = 1
         ligne("Possession") = True
         ligne("Percee") = False
-        ligne("Num2") = False
+        ligne("Num2") = 0
         If PAYS_DEFAUT <> "None" Then ligne("Pays") = PAYS_DEFAUT
         If DEVISE_DEFAUT <> "None" Then ligne("Devises") = DEVISE_DEFAUT
         If CATEGORIE_DEFAUT <> "None" Then ligne("Categorie") = CATEGORIE_DEFAUT
@@ -75,7 +75,7 @@ Partial Public Class Accueil
             If c.ColumnName <> "ID" Then copie(c) = source(c)
         Next
         copie("Seq") = NumeroSuivant()
-        copie("Num2") = False
+        copie("Num2") = 0
         AjouterFiche(copie)
         SaveEnregistrement()
     End Sub

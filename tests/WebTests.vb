@@ -145,4 +145,24 @@ Public Class WebTests
         Fermer()
     End Sub
 
+    <Fact>
+    Public Sub Pendant_la_maintenance_du_site_la_fiche_enregistree_est_marquee()
+        Using site As New Site("6.30")
+            Demarrer()
+            SaveSetting("DataHh", "ListItem", "SITE", site.Adresse)
+            For Each enMaintenance As Boolean In {False, True}
+                site.Maintenance = enMaintenance
+                Dim f As Accueil = Demarrer(neuf:=False)
+                f.Valeur_facialeTextBox.Focus()
+                f.Valeur_facialeTextBox.Text = "Napoléon " & enMaintenance
+                f.EnregistrerToolStripMenuItem.PerformClick()
+                Assert.True(f.Visible)
+                Assert.Equal(If(enMaintenance, 1, 0), CInt(Lire("SELECT Num2 FROM Monnaie WHERE Seq = 1")))
+            Next
+            Demarrer(neuf:=False)
+            Assert.Equal("Napoléon True", Lire("SELECT [Val faciale] FROM Monnaie WHERE Seq = 1"))
+            Fermer()
+        End Using
+    End Sub
+
 End Class

@@ -2,7 +2,7 @@
 CREATE TABLE Monnaie (ID INTEGER PRIMARY KEY AUTOINCREMENT, Seq INTEGER, COL_TYPE TEXT, Possession BIT, Pays TEXT, [Val faciale] TEXT, Devises TEXT, [Année] TEXT, DateAcquisition DATETIME,
     Categorie TEXT, Particularite TEXT, Etat TEXT, Perso TEXT, Perso1 TEXT, Qtite INTEGER, Epoque TEXT, Graveur TEXT, [Matière] TEXT, Diametre TEXT,
     Poid TEXT, Perso2 TEXT, Percee BIT, NbTirage TEXT, Classeur TEXT, Page TEXT, Rangee TEXT, [Position] TEXT, Perso3 TEXT, Lien TEXT, Perso4 TEXT,
-    Notes TEXT, Num2 BIT, Avers IMAGE, Revers IMAGE, Perso5 TEXT, Perso6 TEXT);
+    Notes TEXT, Num2 INTEGER, Avers IMAGE, Revers IMAGE, Perso5 TEXT, Perso6 TEXT);
 CREATE TABLE Pays (ID INTEGER PRIMARY KEY AUTOINCREMENT, Pays TEXT);
 CREATE TABLE Devises (ID INTEGER PRIMARY KEY AUTOINCREMENT, Devises TEXT);
 CREATE TABLE Categorie (ID INTEGER PRIMARY KEY AUTOINCREMENT, Categorie TEXT);

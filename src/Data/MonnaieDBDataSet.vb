@@ -51,7 +51,7 @@ Public Class MonnaieDBDataSet
         Monnaie = NouvelleTable("Monnaie", "Seq:I", "COL_TYPE", "Possession:B", "Pays", "Val faciale", "Devises", "Année", "DateAcquisition:D",
                                 "Categorie", "Particularite", "Etat", "Perso", "Perso1", "Qtite:I", "Epoque", "Graveur", "Matière", "Diametre",
                                 "Poid", "Perso2", "Percee:B", "NbTirage", "Classeur", "Page", "Rangee", "Position", "Perso3", "Lien", "Perso4",
-                                "Notes", "Num2:B", "Avers:O", "Revers:O", "Perso5", "Perso6")
+                                "Notes", "Num2:I", "Avers:O", "Revers:O", "Perso5", "Perso6")
         Pays = NouvelleTable("Pays", "Pays")
         Devises = NouvelleTable("Devises", "Devises")
         Categorie = NouvelleTable("Categorie", "Categorie")

@@ -1,4 +1,4 @@
-' Remplace le site de l'éditeur (rapports, numéro de version, taille de réparation, pages d'aide, de téléchargement, de carte et de commande) : petit serveur HTTP sur 127.0.0.1.
+' Remplace le site de l'éditeur (rapports, numéro de version, taille de réparation, page de maintenance, pages d'aide, de téléchargement, de carte et de commande) : petit serveur HTTP sur 127.0.0.1.
 Namespace SiteEditeur
 
     ''' <summary>
@@ -10,21 +10,24 @@ Namespace SiteEditeur
 
         Public Version As String
         Public TailleReparation As String
+        ' En maintenance, le site sert maintenance.html (sinon : page introuvable).
+        Public Maintenance As Boolean
         Public Sortie As TextWriter
         Public ReadOnly Adresse As String
         Public ReadOnly Journal As New List(Of String)
         Private ReadOnly Ecoute As New HttpListener()
 
         ''' <summary>
-        ''' SiteEditeur.exe port version [taille_reparation] : le journal s'écrit sur la sortie standard.
+        ''' SiteEditeur.exe port version [taille_reparation] [maintenance] : le journal s'écrit sur la sortie standard.
         ''' </summary>
         Shared Sub Main(ByVal args() As String)
             If args.Length < 2 Then
-                Console.WriteLine("Usage : SiteEditeur.exe port version [taille_reparation_Mo]")
+                Console.WriteLine("Usage : SiteEditeur.exe port version [taille_reparation_Mo] [maintenance]")
                 Exit Sub
             End If
             Dim s As New Site(args(1), CInt(args(0)), If(args.Length > 2, args(2), "3000"))
             s.Sortie = Console.Out
+            s.Maintenance = args.Length > 3 AndAlso args(3) = "maintenance"
             Console.WriteLine("Site de l'éditeur sur " & s.Adresse & " (Ctrl+C pour arrêter)")
             Threading.Thread.Sleep(Threading.Timeout.Infinite)
         End Sub
@@ -109,6 +112,8 @@ Namespace SiteEditeur
             Select Case nom
                 Case "version.txt"
                     texte = Version : type = "text/plain; charset=utf-8"
+                Case "maintenance.html"
+                    If Maintenance Then texte = Page("Maintenance", "<p>Le site est en maintenance.</p>")
                 Case "taille_reparation.txt"
                     texte = TailleReparation : type = "text/plain; charset=utf-8"
                 Case "rapport.php"
