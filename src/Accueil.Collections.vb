@@ -225,6 +225,17 @@ Partial Public Class Accueil
         My.Computer.FileSystem.CopyFile(CHEMIN_BASE & "\DataPiecesNV.mdb", dossier & "\DataPiecesNV_" & Format(Now, "yyyy-MM-dd_HH-mm-ss") & ".mdb", True)
     End Sub
 
+    Private Sub SQLQueryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SQLQueryToolStripMenuItem.Click
+        SaveEnregistrement()
+        Try
+            SauvegarderLaBase()
+        Catch ex As Exception
+            MsgBox("Impossible de sauvegarder la base de données :" & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Sauvegarder la base de données")
+            Exit Sub
+        End Try
+        MsgBox("La base de données a été sauvegardée dans le dossier :" & vbCrLf & DossierDesSauvegardes(), MsgBoxStyle.Information, "Sauvegarder la base de données")
+    End Sub
+
     Function DossierDesSauvegardes() As String
         Return Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Collection Pieces\Sauvegardes"
     End Function

@@ -9,11 +9,11 @@ Partial Public Class Accueil
         ImporterListeDepuisOffice(True)
     End Sub
 
-    Private Sub ExporterVersExcelToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ExporterVersExcelToolStripMenuItem1.Click
+    Private Sub ExporterVersExcelToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ExporterVersExcelToolStripMenuItem1.Click, ToolStripMenuItem14.Click
         ExporterListe(True)
     End Sub
 
-    Private Sub ExporterVersOpenOfficeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExporterVersOpenOfficeToolStripMenuItem.Click
+    Private Sub ExporterVersOpenOfficeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExporterVersOpenOfficeToolStripMenuItem.Click, ToolStripMenuItem15.Click
         ExporterListe(False)
     End Sub
 
@@ -120,7 +120,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' Page web des fiches de la liste, avec leurs images avers et revers écrites dans un dossier à côté de la page.
     ''' </summary>
-    Private Sub GénérerCatalogueHtmlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GénérerCatalogueHtmlToolStripMenuItem.Click, GénererCatalogueToolStripMenuItem.Click
+    Private Sub GénérerCatalogueHtmlToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GénérerCatalogueHtmlToolStripMenuItem.Click, GénererCatalogueToolStripMenuItem.Click, ToolStripSplitButton1.ButtonClick
         Dim Fichier As String = FichierAEnregistrer("Générer le catalogue", "Page web (*.html)|*.html", NOM_COLLEC_COURANTE & ".html")
         If Fichier Is Nothing Then Exit Sub
         Cursor.Current = Cursors.WaitCursor

@@ -57,12 +57,12 @@ Partial Public Class Accueil
         AfficherTout(False)
     End Sub
 
-    Private Sub RechercheSimpleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RechercheSimpleToolStripMenuItem.Click, ToolStripButton3.ButtonClick
+    Private Sub RechercheSimpleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RechercheSimpleToolStripMenuItem.Click, ToolStripButton3.ButtonClick, ParChampsToolStripMenuItem.Click
         Dim champ As String = "", valeur As String = ""
         If RechercheSimple.Demander(ChampsRecherche(), champ, valeur) Then Rechercher({champ}, {valeur})
     End Sub
 
-    Private Sub RechercheMulticritèreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RechercheMulticritèreToolStripMenuItem.Click
+    Private Sub RechercheMulticritèreToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RechercheMulticritèreToolStripMenuItem.Click, FiltresCumulatifsToolStripMenuItem.Click
         Dim champs() As String = Nothing, valeurs() As String = Nothing
         If RechercheMulticritere.Demander(ChampsRecherche(), champs, valeurs) Then Rechercher(champs, valeurs)
     End Sub

@@ -167,10 +167,12 @@ Public Class CollectionsTests
     End Sub
 
     <Fact>
-    Public Sub Restaurer_une_sauvegarde_fichier_non_base_refuse()
+    Public Sub Sauvegarder_puis_restaurer_la_base_fichier_non_base_refuse()
         Dim f As Accueil = Demarrer()
-        Dim copie As String = DossierLocal & "/Sauvegardes/copie.mdb"
-        File.Copy(Base, copie)
+        Repondre("OK")
+        f.SQLQueryToolStripMenuItem.PerformClick()
+        Assert.Contains(Vus, Function(v) v.StartsWith("Sauvegarder la base de données | La base de données a été sauvegardée dans le dossier"))
+        Dim copie As String = Directory.GetFiles(DossierLocal & "/Sauvegardes").Single()
         Creer(f, "Perdue")
         Dim faux As String = DossierLocal & "/Sauvegardes/faux.mdb"
         File.WriteAllText(faux, "pas une base")
