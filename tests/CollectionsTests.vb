@@ -172,7 +172,9 @@ Public Class CollectionsTests
         Repondre("OK")
         f.SQLQueryToolStripMenuItem.PerformClick()
         Assert.Contains(Vus, Function(v) v.StartsWith("Sauvegarder la base de données | La base de données a été sauvegardée dans le dossier"))
-        Dim copie As String = Directory.GetFiles(DossierLocal & "/Sauvegardes").Single()
+        ' Renommée : la restauration sauvegarde d'abord la base sous un nom daté à la seconde, peut-être le même.
+        Dim copie As String = DossierLocal & "/Sauvegardes/copie.mdb"
+        File.Move(Directory.GetFiles(DossierLocal & "/Sauvegardes").Single(), copie)
         Creer(f, "Perdue")
         Dim faux As String = DossierLocal & "/Sauvegardes/faux.mdb"
         File.WriteAllText(faux, "pas une base")
