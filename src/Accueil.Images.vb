@@ -87,7 +87,12 @@ Partial Public Class Accueil
     End Sub
 
     Private Sub CollerImage(ByVal avers As Boolean)
-        Dim img As Image = Clipboard.GetImage()
+        Dim img As Image = Nothing
+        Try
+            img = Clipboard.GetImage()
+        Catch ex As Exception
+            ' Sous Mono, l'image qu'un autre programme a mise au presse-papiers ne se lit pas : elle est refusée comme une absence d'image.
+        End Try
         If img Is Nothing Then
             MsgBox("Le presse-papiers ne contient pas d'image.", MsgBoxStyle.Exclamation)
             Exit Sub

@@ -67,8 +67,8 @@ Public Class ImagesTests
         Fermer()
     End Sub
 
-    ' Sous Mono (X11), une image mise au presse-papiers ne se relit pas (GetImage rend Nothing) : le collage
-    ' réussi ne s'essaie pas ici, seul le refus d'un presse-papiers sans image.
+    ' Sous Mono (X11), une image mise au presse-papiers ne se relit pas (GetImage rend Nothing, ou lève une exception
+    ' pour celle d'un autre programme) : le collage réussi ne s'essaie pas ici, seul son refus.
     <Fact>
     Public Sub Copier_une_face_et_coller_sans_image_au_presse_papiers_refuse()
         Dim f As Accueil = Demarrer()
@@ -81,6 +81,16 @@ Public Class ImagesTests
         Repondre(Message())
         f.ToolStripMenuItem21.PerformClick()
         Assert.Contains("Le presse-papiers ne contient pas d'image.", Vus)
+        Assert.Null(f.ReversPictureBox.Image)
+
+        ' L'image PNG d'un autre programme (xclip) est refusée de même, sur chaque face, et le programme reste ouvert.
+        Diagnostics.Process.Start("xclip", "-selection clipboard -t image/png -i """ & Fabriquer("b.png", 40, 30, Color.Blue, Color.Blue) & """").WaitForExit()
+        Vus.Clear()
+        Repondre(Message(), Message())
+        f.CollerLimageToolStripMenuItem.PerformClick()
+        f.ToolStripMenuItem21.PerformClick()
+        Assert.Equal(2, Vus.Where(Function(v) v = "Le presse-papiers ne contient pas d'image.").Count())
+        Assert.Equal(60, f.AversPictureBox.Image.Width)
         Assert.Null(f.ReversPictureBox.Image)
         Fermer()
     End Sub
