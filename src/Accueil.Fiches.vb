@@ -85,6 +85,8 @@ Partial Public Class Accueil
         Validate()
         MonnaieDBDataSet.Monnaie.Rows.Add(ligne)
         MonnaieBindingSource.Position = MonnaieBindingSource.Find("ID", ligne("ID"))
+        ' Sous Mono, la première ligne d'une liste vide ne devient pas la ligne courante de la grille.
+        If MonnaieDataGridView.CurrentRow Is Nothing Then MonnaieDataGridView.CurrentCell = MonnaieDataGridView.Rows(MonnaieBindingSource.Position).Cells("Num")
     End Sub
 
     ''' <summary>

@@ -152,6 +152,9 @@ Public Class WebTests
             SaveSetting("DataHh", "ListItem", "SITE", site.Adresse)
             For Each enMaintenance As Boolean In {False, True}
                 site.Maintenance = enMaintenance
+                ' Un premier lancement : la collection reçoit sa première fiche.
+                Fermer()
+                Directory.Delete(DossierLocal, True)
                 Dim f As Accueil = Demarrer(neuf:=False)
                 f.Valeur_facialeTextBox.Focus()
                 f.Valeur_facialeTextBox.Text = "Napoléon " & enMaintenance
