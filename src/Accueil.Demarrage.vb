@@ -158,22 +158,43 @@ Partial Public Class Accueil
     End Sub
 
     ' Une fiche sans valeur pour une liste (Pays, Devise…) laisse la liste vide, comme sous Windows ; Mono y
-    ' laissait le premier élément, qu'un enregistrement aurait ensuite écrit dans la fiche.
+    ' laissait le premier élément, ou le texte de la fiche précédente, qu'un enregistrement aurait ensuite écrit
+    ' dans la fiche et dans la liste.
     Private Sub Accueil_HandleCreated_Listes(sender As Object, e As EventArgs) Handles Me.HandleCreated
         For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
             For Each liaison As Binding In liste.DataBindings
                 AddHandler liaison.Format, AddressOf ListeSansValeur
             Next
         Next
+        AddHandler TxtBoxDateAcq.DataBindings("Text").Parse, AddressOf DateSaisie
     End Sub
 
     Private Sub ListeSansValeur(sender As Object, e As ConvertEventArgs)
-        If IsDBNull(e.Value) OrElse e.Value Is Nothing OrElse e.Value.ToString() = "" Then CType(CType(sender, Binding).Control, ComboBox).SelectedIndex = -1
+        If IsDBNull(e.Value) OrElse e.Value Is Nothing OrElse e.Value.ToString() = "" Then
+            CType(CType(sender, Binding).Control, ComboBox).SelectedIndex = -1
+            CType(sender, Binding).Control.Text = ""
+        End If
     End Sub
 
-    ' La fenêtre s'ouvre avec les totaux de la liste dans la barre d'état.
+    ' La date saisie : vide, la fiche n'a pas de date ; un texte qui n'est pas (encore) une date laisse la fiche
+    ' comme elle est (Mono lèverait l'erreur de conversion au lieu de garder l'ancienne valeur).
+    Private Sub DateSaisie(sender As Object, e As ConvertEventArgs)
+        If e.Value.ToString() = "" Then
+            e.Value = DBNull.Value
+        ElseIf IsDate(e.Value) Then
+            e.Value = CDate(e.Value)
+        Else
+            e.Value = CType(MonnaieBindingSource.Current, DataRowView)("DateAcquisition")
+        End If
+    End Sub
+
+    ' La fenêtre s'ouvre avec les totaux de la liste dans la barre d'état, et chaque liste sur la valeur de la fiche
+    ' (Mono y choisit le premier élément en les liant).
     Private Sub Accueil_Shown_Totaux(sender As Object, e As EventArgs) Handles Me.Shown
         maj_total()
+        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+            liste.DataBindings("SelectedValue").ReadValue()
+        Next
     End Sub
 
     Private Sub Accueil_Resize(sender As Object, e As EventArgs) Handles Me.Resize

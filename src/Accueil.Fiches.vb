@@ -92,6 +92,8 @@ Partial Public Class Accueil
     ''' sa première fiche, comme au démarrage.
     ''' </summary>
     Sub FicheRetiree()
+        ' Sous Mono, la liste passe à la fiche suivante sans que la fiche affichée la suive.
+        If MonnaieDataGridView.CurrentRow IsNot Nothing Then MonnaieBindingSource.Position = MonnaieDataGridView.CurrentRow.Index
         MonnaieTableAdapter.Update(MonnaieDBDataSet.Monnaie)
         If MonnaieTableAdapter.CountCollecType(NOM_COLLEC_COURANTE) = 0 Then NouvelEnregistrement()
         SaveEnregistrement()
@@ -130,7 +132,8 @@ Partial Public Class Accueil
 
     ''' <summary>
     ''' Valide le champ en cours de saisie : sa valeur passe dans la fiche avant que SaveEnregistrement écrive la base
-    ''' (sous Mono, ContainerControl.Validate ne le fait pas).
+    ''' (sous Mono, ContainerControl.Validate ne le fait pas). Une valeur tapée dans une liste y choisit son élément
+    ''' (sous Mono, la sélection ne suit pas la frappe), qui passe dans la fiche.
     ''' </summary>
     Public Shadows Function Validate() As Boolean
         If ActiveControl IsNot Nothing Then
@@ -138,6 +141,10 @@ Partial Public Class Accueil
                 liaison.WriteValue()
             Next
         End If
+        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+            liste.Text = liste.Text
+            If liste.SelectedValue IsNot Nothing Then liste.DataBindings("SelectedValue").WriteValue()
+        Next
         Return MyBase.Validate()
     End Function
 

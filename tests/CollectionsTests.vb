@@ -109,8 +109,13 @@ Public Class CollectionsTests
     Public Sub Reinitialiser_la_base_revient_au_modele()
         Dim f As Accueil = Demarrer()
         Creer(f, "Médailles")
+        ' La fiche affichée a un pays et une devise : la base neuve n'en reçoit aucun.
+        f.PaysComboBox.Text = "France"
+        f.DevisesComboBox.Text = "Franc"
+        f.EnregistrerToolStripMenuItem.PerformClick()
         Repondre("Oui")
         f.RéinitialiserLaBaseDeDonnéeToolStripMenuItem.PerformClick()
+        Assert.Equal(0L, Lire("SELECT (SELECT COUNT(*) FROM Pays) + (SELECT COUNT(*) FROM Devises)"))
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM Sequence"))
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM Monnaie WHERE COL_TYPE = 'Médailles'"))
         Assert.Equal(1, f.MonnaieDataGridView.RowCount)

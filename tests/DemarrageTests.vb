@@ -24,7 +24,9 @@ Public Class DemarrageTests
     Public Sub Une_fiche_sans_valeurs_s_affiche_sans_erreur_et_la_saisie_s_enregistre()
         Dim f As Accueil = Demarrer()
         f.ExecuterSQL("INSERT INTO Monnaie (Seq, COL_TYPE) VALUES (?, ?)", 2, "Collection Demo")
+        f.ExecuterSQL("INSERT INTO Pays (Pays) VALUES (?)", "Zanzibar")
         f = Demarrer(neuf:=False)
+        Assert.Equal("", f.PaysComboBox.Text)
         f.MonnaieBindingSource.Position = 1
         Assert.Equal("2", f.IDTextBox.Text)
         Assert.False(f.CheckBoxPossession.Checked)

@@ -52,9 +52,10 @@ Public Class FichesTests
         f.NotesTextBox.Text = "Belle pièce"
         f.PrixAchatTextBox.Text = "12"
         Assert.StartsWith("12", f.ToolStripPrixTotal.Text)
-        ' Un pays nouveau, saisi dans sa liste, rejoint la table Pays à l'enregistrement.
+        ' Un pays nouveau, saisi dans sa liste avant un autre champ, rejoint la table Pays et la fiche à l'enregistrement.
         f.PaysComboBox.Focus()
         f.PaysComboBox.Text = "Atlantide"
+        f.NotesTextBox.Focus()
         f.EnregistrerToolStripMenuItem.PerformClick()
         Assert.Equal(1, Nb("SELECT COUNT(*) FROM Pays WHERE Pays = 'Atlantide'"))
         Assert.Equal("Atlantide", Lire("SELECT Pays FROM Monnaie WHERE Seq = 3"))
@@ -175,6 +176,36 @@ Public Class FichesTests
         f = Demarrer(neuf:=False)
         Assert.Equal(1, f.MonnaieDataGridView.RowCount)
         Assert.Equal(1, Nb("SELECT COUNT(*) FROM Monnaie WHERE COL_TYPE = 'Collection Demo' AND Seq = 1"))
+        Fermer()
+    End Sub
+
+    <Fact>
+    Public Sub Apres_un_transfert_la_liste_et_la_fiche_montrent_la_meme_fiche()
+        Dim f As Accueil = Demarrer()
+        f.ExecuterSQL("INSERT INTO Sequence (Seq, COL_TYPE, Commentaire) VALUES (?, ?, ?)", 0, "Autre", "")
+        For i As Integer = 2 To 4
+            f.NouveauToolStripMenuItem.PerformClick()
+        Next
+        f.MonnaieBindingSource.Position = 1
+        Repondre("=Autre")
+        f.TransfererTSMenu.PerformClick()
+        Assert.Equal("3", f.IDTextBox.Text)
+        Assert.Equal(f.MonnaieBindingSource.Position, f.MonnaieDataGridView.CurrentRow.Index)
+        Fermer()
+    End Sub
+
+    <Fact>
+    Public Sub La_date_se_tape_caractere_par_caractere_et_une_date_effacee_est_vide()
+        Dim f As Accueil = Demarrer()
+        f.TxtBoxDateAcq.Focus()
+        For Each texte As String In {"", "2", "20", "2020-03-0", "2020-03-04"}
+            f.TxtBoxDateAcq.Text = texte
+        Next
+        f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.Equal(#3/4/2020#, CDate(Lire("SELECT DateAcquisition FROM Monnaie")))
+        f.TxtBoxDateAcq.Text = ""
+        f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.True(IsDBNull(Lire("SELECT DateAcquisition FROM Monnaie")))
         Fermer()
     End Sub
 
