@@ -8,10 +8,10 @@ Partial Public Class Accueil
     Private colonneTableau, ligneTableau As Integer
 
     ''' <summary>
-    ''' Imprime la fiche courante (pDoc_PrintPage) par l'aperçu, d'où elle part à l'imprimante.
+    ''' Imprime la fiche courante (pDoc_PrintPage) à l'imprimante par défaut.
     ''' </summary>
     Sub ImpressionUnitaire()
-        Apercu(pDoc)
+        pDoc.Print()
     End Sub
 
     ''' <summary>
@@ -24,7 +24,7 @@ Partial Public Class Accueil
         ' Ajouté après pDoc_PrintPage (Handles), il passe après lui sur chaque page.
         AddHandler pDoc.PrintPage, AddressOf FicheSuivante
         Try
-            Apercu(pDoc)
+            pDoc.Print()
         Finally
             RemoveHandler pDoc.PrintPage, AddressOf FicheSuivante
             IMPRESSION_LISTE = False
@@ -32,9 +32,10 @@ Partial Public Class Accueil
         End Try
     End Sub
 
-    ' pPreview sert aux fiches et au tableau ; lui donner le document refait l'aperçu.
+    ' Lui donner le document refait l'aperçu ; il s'ouvre sur la première page.
     Private Sub Apercu(ByVal document As PrintDocument)
         pPreview.Document = document
+        pPreview.PrintPreviewControl.StartPage = 0
         pPreview.ShowDialog()
     End Sub
 
@@ -132,8 +133,14 @@ Partial Public Class Accueil
     Private Sub CelluleTableau(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal fond As Brush, ByVal cadre As RectangleF)
         If fond IsNot Nothing Then g.FillRectangle(fond, cadre)
         g.DrawRectangle(Pens.Gray, cadre.X, cadre.Y, cadre.Width, cadre.Height)
-        Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap}
-        g.DrawString(Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), format)
+        Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap}
+        ' Sous Mono, l'impression perd le texte écrit dans un rectangle et place celui écrit en un point sans tenir
+        ' compte de l'unité de la page : il est écrit à l'origine, amenée dans sa case, et coupé au bord de la case.
+        Dim etat As Drawing2D.GraphicsState = g.Save()
+        g.SetClip(RectangleF.Inflate(cadre, -1, 0))
+        g.TranslateTransform(cadre.X + 1, cadre.Y + cadre.Height / 2)
+        g.DrawString(Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, 0, 0, format)
+        g.Restore(etat)
     End Sub
 
 End Class
