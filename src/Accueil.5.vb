@@ -130,7 +130,7 @@ Partial Public Class Accueil
                 e.Graphics.DrawRectangle(drawRectanglePen, drawRectangle, drawTextAreaDroite, largeurCadre, hauteurCadre)
                 Dim drawFormatDroit As New StringFormat
                 drawFormatDroit.Alignment = StringAlignment.Near 'médian, près, loin
-                e.Graphics.DrawString(Lib_Ident, FontCadre, SolidBrushCadre, drawRectangleF, drawFormatDroit)
+                TexteDansCadre(e.Graphics, Lib_Ident, FontCadre, SolidBrushCadre, drawRectangleF, drawRectangleF.Location, drawFormatDroit)
 
                 ' Fields print in pairs on rows 50 apart, label at the row top and value 20 lower
                 ' and 20 to the right. The second field of a pair goes to x 400 only when the

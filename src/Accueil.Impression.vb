@@ -134,12 +134,18 @@ Partial Public Class Accueil
         If fond IsNot Nothing Then g.FillRectangle(fond, cadre)
         g.DrawRectangle(Pens.Gray, cadre.X, cadre.Y, cadre.Width, cadre.Height)
         Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap}
-        ' Sous Mono, l'impression perd le texte écrit dans un rectangle et place celui écrit en un point sans tenir
-        ' compte de l'unité de la page : il est écrit à l'origine, amenée dans sa case, et coupé au bord de la case.
+        TexteDansCadre(g, Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), New PointF(cadre.X + 1, cadre.Y + cadre.Height / 2), format)
+    End Sub
+
+    ''' <summary>
+    ''' Sous Mono, l'impression perd le texte écrit dans un rectangle et place celui écrit en un point sans tenir
+    ''' compte de l'unité de la page : le texte est écrit à l'origine, amenée au point donné, et coupé au bord du cadre.
+    ''' </summary>
+    Sub TexteDansCadre(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal pinceau As Brush, ByVal cadre As RectangleF, ByVal point As PointF, ByVal format As StringFormat)
         Dim etat As Drawing2D.GraphicsState = g.Save()
-        g.SetClip(RectangleF.Inflate(cadre, -1, 0))
-        g.TranslateTransform(cadre.X + 1, cadre.Y + cadre.Height / 2)
-        g.DrawString(Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, 0, 0, format)
+        g.SetClip(cadre)
+        g.TranslateTransform(point.X, point.Y)
+        g.DrawString(texte, police, pinceau, 0, 0, format)
         g.Restore(etat)
     End Sub
 

@@ -104,6 +104,7 @@ Public Class ImpressionTests
         ' Tout coché (par défaut) : la fiche arrive à la file PDF avec ses champs, et les notes continuent sur une
         ' seconde page.
         Assert.Equal(2, toutes.Length)
+        Assert.Contains("Fiche n° 1", toutes(0))
         Assert.Contains("Pays:", toutes(0))
         Assert.Contains(Jeton, toutes(0))
         Assert.Contains("Les notes de la pièce", toutes(1))
