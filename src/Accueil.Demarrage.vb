@@ -157,11 +157,16 @@ Partial Public Class Accueil
         MonnaieDataGridView.Height = max(50, StatusStrip1.Top - MonnaieDataGridView.Top - 2)
     End Sub
 
+    ' Les listes de la fiche, liées chacune à une table de valeurs (Pays, Devises…).
+    Private Function ListesDeLaFiche() As ComboBox()
+        Return {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+    End Function
+
     ' Une fiche sans valeur pour une liste (Pays, Devise…) laisse la liste vide, comme sous Windows ; Mono y
     ' laissait le premier élément, ou le texte de la fiche précédente, qu'un enregistrement aurait ensuite écrit
     ' dans la fiche et dans la liste.
     Private Sub Accueil_HandleCreated_Listes(sender As Object, e As EventArgs) Handles Me.HandleCreated
-        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+        For Each liste As ComboBox In ListesDeLaFiche()
             For Each liaison As Binding In liste.DataBindings
                 AddHandler liaison.Format, AddressOf ListeSansValeur
             Next
@@ -192,7 +197,7 @@ Partial Public Class Accueil
     ' (Mono y choisit le premier élément en les liant).
     Private Sub Accueil_Shown_Totaux(sender As Object, e As EventArgs) Handles Me.Shown
         maj_total()
-        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+        For Each liste As ComboBox In ListesDeLaFiche()
             liste.DataBindings("SelectedValue").ReadValue()
         Next
     End Sub

@@ -143,7 +143,7 @@ Partial Public Class Accueil
                 liaison.WriteValue()
             Next
         End If
-        For Each liste As ComboBox In {PaysComboBox, DevisesComboBox, MatièreComboBox, CouleurComboBox, ComboBoxCategorie, ComboBoxEtat}
+        For Each liste As ComboBox In ListesDeLaFiche()
             liste.Text = liste.Text
             If liste.SelectedValue IsNot Nothing Then liste.DataBindings("SelectedValue").WriteValue()
         Next
