@@ -130,14 +130,14 @@ Partial Public Class Accueil
                 e.Graphics.DrawRectangle(drawRectanglePen, drawRectangle, drawTextAreaDroite, largeurCadre, hauteurCadre)
                 Dim drawFormatDroit As New StringFormat
                 drawFormatDroit.Alignment = StringAlignment.Near 'médian, près, loin
-                TexteDansCadre(e.Graphics, Lib_Ident, FontCadre, SolidBrushCadre, drawRectangleF, drawRectangleF.Location, drawFormatDroit)
+                TexteDansCadre(e.Graphics, Lib_Ident, FontCadre, SolidBrushCadre, drawRectangleF, drawFormatDroit)
 
                 ' Fields print in pairs on rows 50 apart, label at the row top and value 20 lower
                 ' and 20 to the right. The second field of a pair goes to x 400 only when the
                 ' first is shown; otherwise it takes the left column at x 100.
                 If b_IsItemListChecked(2) = True Then
-                    e.Graphics.DrawString("Pays:", Font_LibelleChamps, Brushes.Blue, 100, Hauteur_Max_Image + 130)
-                    e.Graphics.DrawString(PaysComboBox.Text, Font_ValeurChamps, Brushes.Black, 120, Hauteur_Max_Image + 150)
+                    TexteEnPoint(e.Graphics, "Pays:", Font_LibelleChamps, Brushes.Blue, 100, Hauteur_Max_Image + 130)
+                    TexteEnPoint(e.Graphics, PaysComboBox.Text, Font_ValeurChamps, Brushes.Black, 120, Hauteur_Max_Image + 150)
                 End If
                 If b_IsItemListChecked(13) = True Then
                     ' A blank custom label falls back to the built-in French wording; the other
@@ -153,17 +153,17 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString(libelle_Que_Epoque_Graveur, Font_LibelleChamps, Brushes.Blue, Col_Lib, Hauteur_Max_Image + 130)
+                    TexteEnPoint(e.Graphics, libelle_Que_Epoque_Graveur, Font_LibelleChamps, Brushes.Blue, Col_Lib, Hauteur_Max_Image + 130)
                     ' The value printed under this label comes from CouleurComboBox.
-                    e.Graphics.DrawString(CouleurComboBox.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, Hauteur_Max_Image + 150)
+                    TexteEnPoint(e.Graphics, CouleurComboBox.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, Hauteur_Max_Image + 150)
                 End If
                 ' This first row sets from_y absolutely; later rows add 50 only when at least one
                 ' field of their pair is printed.
                 If b_IsItemListChecked(2) = True Or b_IsItemListChecked(13) = True Then from_y = Hauteur_Max_Image + 130 + 50
 
                 If b_IsItemListChecked(4) = True Then
-                    e.Graphics.DrawString("Devise:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
-                    e.Graphics.DrawString(DevisesComboBox.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
+                    TexteEnPoint(e.Graphics, "Devise:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, DevisesComboBox.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
                 End If
                 If b_IsItemListChecked(14) = True Then
                     If Not LIBELLE_GRAVEUR = "" Then
@@ -177,8 +177,8 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString(libelle_Que_Epoque_Graveur, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
-                    e.Graphics.DrawString(TextBoxGraveur.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
+                    TexteEnPoint(e.Graphics, libelle_Que_Epoque_Graveur, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
+                    TexteEnPoint(e.Graphics, TextBoxGraveur.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
                 End If
                 If b_IsItemListChecked(4) = True Or b_IsItemListChecked(14) = True Then from_y += 50
                 If b_IsItemListChecked(9) = True Then
@@ -187,8 +187,8 @@ Partial Public Class Accueil
                     Else
                         Libelle_Condition_Potin = "Condition:"
                     End If
-                    e.Graphics.DrawString(Libelle_Condition_Potin, Font_LibelleChamps, Brushes.Blue, 100, from_y)
-                    e.Graphics.DrawString(ComboBoxEtat.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
+                    TexteEnPoint(e.Graphics, Libelle_Condition_Potin, Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, ComboBoxEtat.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
                 End If
                 If b_IsItemListChecked(15) = True Then
                     If Not LIBELLE_METAL = "" Then
@@ -202,8 +202,8 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString(Texte_Metal, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
-                    e.Graphics.DrawString(MatièreComboBox.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
+                    TexteEnPoint(e.Graphics, Texte_Metal, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
+                    TexteEnPoint(e.Graphics, MatièreComboBox.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
                 End If
                 If b_IsItemListChecked(9) = True Or b_IsItemListChecked(15) = True Then from_y += 50
 
@@ -213,8 +213,8 @@ Partial Public Class Accueil
                     Else
                         Texte_Poid = "Poids:"
                     End If
-                    e.Graphics.DrawString(Texte_Poid, Font_LibelleChamps, Brushes.Blue, 100, from_y)
-                    e.Graphics.DrawString(txtboxPoid.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
+                    TexteEnPoint(e.Graphics, Texte_Poid, Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, txtboxPoid.Text, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
                 End If
                 If b_IsItemListChecked(16) = True Then
                     Dim Col_Lib As Integer
@@ -223,14 +223,14 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString("Diamètre:", Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
-                    e.Graphics.DrawString(TxtboxDiametre.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
+                    TexteEnPoint(e.Graphics, "Diamètre:", Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
+                    TexteEnPoint(e.Graphics, TxtboxDiametre.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
                 End If
                 If b_IsItemListChecked(17) = True Or b_IsItemListChecked(16) = True Then from_y += 50
 
                 If b_IsItemListChecked(10) = True Then
-                    e.Graphics.DrawString("Valeur estimée:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
-                    e.Graphics.DrawString(ValeurEstimeeTextBox.Text & " " & SYMBOLE_DEVISE, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
+                    TexteEnPoint(e.Graphics, "Valeur estimée:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, ValeurEstimeeTextBox.Text & " " & SYMBOLE_DEVISE, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
                 End If
                 If b_IsItemListChecked(11) = True Then
                     Dim Col_Lib As Integer
@@ -239,21 +239,21 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString("Prix d'achat:", Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
-                    e.Graphics.DrawString(PrixAchatTextBox.Text & " " & SYMBOLE_DEVISE, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
+                    TexteEnPoint(e.Graphics, "Prix d'achat:", Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
+                    TexteEnPoint(e.Graphics, PrixAchatTextBox.Text & " " & SYMBOLE_DEVISE, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
                 End If
                 If b_IsItemListChecked(10) = True Or b_IsItemListChecked(11) = True Then from_y += 50
 
 
                 If b_IsItemListChecked(1) = True Then
-                    e.Graphics.DrawString("Possession:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, "Possession:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
                     Dim possession As String
                     If CheckBoxPossession.Checked = True Then
                         possession = "Oui"
                     Else
                         possession = "Non"
                     End If
-                    e.Graphics.DrawString(possession, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
+                    TexteEnPoint(e.Graphics, possession, Font_ValeurChamps, Brushes.Black, 120, from_y + 20)
                 End If
                 If b_IsItemListChecked(8) = True Then
                     If Not LIBELLE_PARTICULARITE = "" Then
@@ -267,13 +267,13 @@ Partial Public Class Accueil
                     Else
                         Col_Lib = 100
                     End If
-                    e.Graphics.DrawString(Texte_Particularite, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
-                    e.Graphics.DrawString(TextBoxParticularite.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
+                    TexteEnPoint(e.Graphics, Texte_Particularite, Font_LibelleChamps, Brushes.Blue, Col_Lib, from_y)
+                    TexteEnPoint(e.Graphics, TextBoxParticularite.Text, Font_ValeurChamps, Brushes.Black, Col_Lib + 20, from_y + 20)
                 End If
                 If b_IsItemListChecked(8) = True Or b_IsItemListChecked(1) = True Then from_y += 50
 
                 If b_IsItemListChecked(28) = True Then
-                    e.Graphics.DrawString("Commentaires:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
+                    TexteEnPoint(e.Graphics, "Commentaires:", Font_LibelleChamps, Brushes.Blue, 100, from_y)
                 End If
                 ' Leaves 30 below the "Commentaires:" label before the notes, even when that label
                 ' is not drawn.
@@ -302,9 +302,9 @@ Partial Public Class Accueil
                 drawFormat.Trimming = StringTrimming.Word
                 ' With LineLimit and word trimming, CharsFitted counts only whole lines that fit
                 ' the rectangle, so the next page resumes at the first character not drawn.
-                e.Graphics.MeasureString(drawText.Substring(currentCharIndex), drawFont, drawRectangleF.Size, _
+                MesurerDansCadre(e.Graphics, drawText.Substring(currentCharIndex), drawFont, drawRectangleF.Size, _
                     drawFormat, CharsFitted, LinesFilled)
-                e.Graphics.DrawString(drawText.Substring(currentCharIndex, CharsFitted), drawFont, _
+                TexteDansCadre(e.Graphics, drawText.Substring(currentCharIndex, CharsFitted), drawFont, _
                     drawBrush, drawRectangleF, drawFormat)
                 ' currentCharIndex is a field, so the notes position carries from one PrintPage
                 ' call to the next; a nonzero value makes the next call print a continuation page.

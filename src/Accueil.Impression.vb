@@ -134,19 +134,50 @@ Partial Public Class Accueil
         If fond IsNot Nothing Then g.FillRectangle(fond, cadre)
         g.DrawRectangle(Pens.Gray, cadre.X, cadre.Y, cadre.Width, cadre.Height)
         Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap}
-        TexteDansCadre(g, Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), New PointF(cadre.X + 1, cadre.Y + cadre.Height / 2), format)
+        TexteDansCadre(g, Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), format)
     End Sub
 
+    ' Sous Mono, le texte envoyé à l'imprimante est mis en lignes et mesuré en points, sans tenir compte de l'unité de
+    ' la page (le centième de pouce) ; l'aperçu, dessiné sur une image d'un point par centième de pouce, et Windows la
+    ' suivent. Vrai, au début d'une impression, si le texte de ses cadres doit être écrit en points.
+    Private TEXTE_EN_POINTS As Boolean
+
+    Private Sub UniteDuTexte(ByVal sender As Object, ByVal e As PrintEventArgs) Handles pDoc.BeginPrint, MyPrintDocument.BeginPrint
+        TEXTE_EN_POINTS = Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not CType(sender, PrintDocument).PrintController.IsPreview
+    End Sub
+
+    ' Un cadre de la page (en centièmes de pouce) dans l'unité du texte.
+    Private Function CadreDuTexte(ByVal cadre As RectangleF) As RectangleF
+        Dim k As Single = If(TEXTE_EN_POINTS, 0.72F, 1)
+        Return New RectangleF(cadre.X * k, cadre.Y * k, cadre.Width * k, cadre.Height * k)
+    End Function
+
     ''' <summary>
-    ''' Sous Mono, l'impression perd le texte écrit dans un rectangle et place celui écrit en un point sans tenir
-    ''' compte de l'unité de la page : le texte est écrit à l'origine, amenée au point donné, et coupé au bord du cadre.
+    ''' Écrit le texte dans le cadre, coupé à son bord : depuis l'origine amenée au coin du cadre, dans un rectangle
+    ''' de même taille.
     ''' </summary>
-    Sub TexteDansCadre(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal pinceau As Brush, ByVal cadre As RectangleF, ByVal point As PointF, ByVal format As StringFormat)
+    Sub TexteDansCadre(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal pinceau As Brush, ByVal cadre As RectangleF, ByVal format As StringFormat)
         Dim etat As Drawing2D.GraphicsState = g.Save()
+        If TEXTE_EN_POINTS Then g.PageUnit = GraphicsUnit.Point
+        cadre = CadreDuTexte(cadre)
         g.SetClip(cadre)
-        g.TranslateTransform(point.X, point.Y)
-        g.DrawString(texte, police, pinceau, 0, 0, format)
+        g.TranslateTransform(cadre.X, cadre.Y)
+        g.DrawString(texte, police, pinceau, New RectangleF(0, 0, cadre.Width, cadre.Height), format)
         g.Restore(etat)
+    End Sub
+
+    ' Le texte écrit au point (x, y) : depuis l'origine amenée en ce point (sous Mono, le point lui-même serait lu
+    ' en points).
+    Sub TexteEnPoint(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal pinceau As Brush, ByVal x As Single, ByVal y As Single)
+        Dim etat As Drawing2D.GraphicsState = g.Save()
+        g.TranslateTransform(x, y)
+        g.DrawString(texte, police, pinceau, 0, 0)
+        g.Restore(etat)
+    End Sub
+
+    ' MeasureString pour un texte que TexteDansCadre écrira dans un cadre de cette taille.
+    Sub MesurerDansCadre(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal taille As SizeF, ByVal format As StringFormat, ByRef caracteres As Integer, ByRef lignes As Integer)
+        g.MeasureString(texte, police, CadreDuTexte(New RectangleF(PointF.Empty, taille)).Size, format, caracteres, lignes)
     End Sub
 
 End Class

@@ -5,8 +5,8 @@ Public Class ImpressionTests
 
     Private Pages As PreviewPageInfo()
     Private Debut As Integer
-    Private ReadOnly Jeton As String = "J" & (Now.Ticks Mod 10000000).ToString("0000000") ' court : sous Mono, le texte imprimé de la fiche glisse vers la droite
-    Private ReadOnly NotesLongues As String = String.Join(" ", Enumerable.Repeat("Les notes de la pièce continuent.", 130))
+    Private ReadOnly Jeton As String = "J" & (Now.Ticks Mod 10000000).ToString("0000000")
+    Private ReadOnly NotesLongues As String = String.Join(" ", Enumerable.Repeat("Les notes de la pièce continuent.", 130)) & " Fin" & Jeton
 
     ' Lance une action qui peut ouvrir l'aperçu, même depuis une fenêtre à laquelle Banc répond (il ne répond pas à
     ' deux fenêtres à la fois) : une minuterie à part refait le document de l'aperçu sur un contrôleur
@@ -86,7 +86,7 @@ Public Class ImpressionTests
     <Fact>
     Public Sub La_fiche_courante_part_a_l_imprimante_avec_ses_images_les_champs_coches_et_ses_longues_notes_sur_deux_pages()
         Dim f As Accueil = Demarrer()
-        Remplir(f, 0, Jeton, NotesLongues, images:=True)
+        Remplir(f, 0, Jeton & " Bundesrepublik Deutschland", NotesLongues, images:=True)
         Dim toutes As String()
         Dim images As New PreviewPrintController
         Repondre(Sub(fen As Form)
@@ -101,13 +101,14 @@ Public Class ImpressionTests
                  End Sub)
         f.ToolStripButton10.PerformClick()
 
-        ' Tout coché (par défaut) : la fiche arrive à la file PDF avec ses champs, et les notes continuent sur une
-        ' seconde page.
+        ' Tout coché (par défaut) : la fiche arrive à la file PDF avec ses champs, la valeur longue de la colonne de
+        ' droite entière, et les notes continuent sur une seconde page, chaque mot à sa place dans l'ordre.
         Assert.Equal(2, toutes.Length)
         Assert.Contains("Fiche n° 1", toutes(0))
         Assert.Contains("Pays:", toutes(0))
-        Assert.Contains(Jeton, toutes(0))
+        Assert.Contains(Jeton & " Bundesrepublik Deutschland", toutes(0))
         Assert.Contains("Les notes de la pièce", toutes(1))
+        Assert.Contains(NotesLongues, Text.RegularExpressions.Regex.Replace(String.Join(" ", toutes), "\s+", " "))
         ' Sans pays, époque, prix d'achat ni commentaires : l'avers et le revers, les rangées commencent sous les
         ' images (la devise), la valeur estimée reste seule sur sa rangée, rien sous la dernière rangée, une page.
         Dim choisies As PreviewPageInfo() = images.GetPreviewPageInfo()
