@@ -133,7 +133,7 @@ Partial Public Class Accueil
     Private Sub CelluleTableau(ByVal g As Graphics, ByVal texte As String, ByVal police As Font, ByVal fond As Brush, ByVal cadre As RectangleF)
         If fond IsNot Nothing Then g.FillRectangle(fond, cadre)
         g.DrawRectangle(Pens.Gray, cadre.X, cadre.Y, cadre.Width, cadre.Height)
-        Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .FormatFlags = StringFormatFlags.NoWrap}
+        Dim format As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter, .FormatFlags = StringFormatFlags.NoWrap}
         TexteDansCadre(g, Replace(Replace(texte, vbCr, " "), vbLf, " "), police, Brushes.Black, RectangleF.Inflate(cadre, -1, 0), format)
     End Sub
 
