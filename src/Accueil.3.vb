@@ -18,6 +18,8 @@ Partial Public Class Accueil
     Sub Change_Theme(ByRef NumTheme As Integer, Optional ByRef CFond As String = "", Optional ByRef CTitre As String = "", Optional ByRef CFondChamp As String = "", Optional ByRef CTexteChamp As String = "", Optional ByRef CFondCellule1 As String = "", Optional ByRef CTexteCellule1 As String = "", Optional ByRef CFondCellule2 As String = "", Optional ByRef CTexteCellule2 As String = "", Optional ByRef CGrille As String = "", Optional ByRef usimagefond As Boolean = False)
 
         'Image de fond
+        ' The picture shown before is released once replaced, so its file isn't held.
+        Dim ImageFondPrecedente As Image = Me.BackgroundImage
         If usimagefond Then
             ' A missing or unreadable picture file is not an error. The window just falls back to
             ' having no background picture.
@@ -31,6 +33,7 @@ Partial Public Class Accueil
         Else
             Me.BackgroundImage = Nothing
         End If
+        If ImageFondPrecedente IsNot Nothing AndAlso ImageFondPrecedente IsNot Me.BackgroundImage Then ImageFondPrecedente.Dispose()
 
         ' Every branch of the Select, Case Else included, assigns all of these, so none is left as
         ' Color.Empty when the controls are painted.

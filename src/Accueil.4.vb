@@ -336,9 +336,9 @@ Partial Public Class Accueil
         '#################################### SAVE DES DONNEES EN BASE ####################################
         Try
             ' Validate and EndEdit push pending edits into the DataSet before Update writes it.
-            ' maj_total runs after the write, so the totals match the saved rows. Any failure in
-            ' this block is ignored, including both sequence attempts, and the save still goes on
-            ' to rebind the images.
+            ' maj_total runs after the write, so the totals match the saved rows. A failure in
+            ' this block is shown in a message; both sequence attempts are ignored. The save still
+            ' goes on to rebind the images, and unsaved edits stay for the next save.
             Me.Validate()
             MonnaieBindingSource.EndEdit()
             MonnaieTableAdapter.Update(MonnaieDBDataSet.Monnaie)
@@ -360,7 +360,7 @@ Partial Public Class Accueil
             End Try
 
         Catch ex As Exception
-
+            MsgBox("Les modifications n'ont pas pu être enregistrées :" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Enregistrer")
         End Try
 
         '#############################################################################################
@@ -611,10 +611,10 @@ Partial Public Class Accueil
         ' refilled. Returns False when the value already exists or the insert fails, and the
         ' default False when anything else throws. The match uses LIKE, so wildcard characters in
         ' the text widen it. A Nothing value is treated as an empty string.
+        Dim cnx As OleDbConnection = New OleDbConnection()
         Try
 
 
-            Dim cnx As OleDbConnection = New OleDbConnection()
             Dim cmd As OleDbCommand = New OleDbCommand()
             Dim da As OleDbDataAdapter = New OleDbDataAdapter()
             Dim ds As DataSet = New DataSet()
@@ -712,7 +712,7 @@ Partial Public Class Accueil
 
             End If
         Catch ex2 As Exception
-
+            cnx.Close()
         End Try
 
     End Function
@@ -721,8 +721,8 @@ Partial Public Class Accueil
     Public Function MettreAjourTableMatiere(valeur As String) As Boolean
 
         ' Same steps and return values as MettreAjourTableDevise, applied to Matière.
+        Dim cnx As OleDbConnection = New OleDbConnection()
         Try
-            Dim cnx As OleDbConnection = New OleDbConnection()
             Dim cmd As OleDbCommand = New OleDbCommand()
             Dim da As OleDbDataAdapter = New OleDbDataAdapter()
             Dim ds As DataSet = New DataSet()
@@ -812,7 +812,7 @@ Partial Public Class Accueil
 
             End If
         Catch ex2 As Exception
-
+            cnx.Close()
         End Try
 
 
@@ -823,8 +823,8 @@ Partial Public Class Accueil
 
 
         ' Same steps and return values as MettreAjourTableDevise, applied to Pays.
+        Dim cnx As OleDbConnection = New OleDbConnection()
         Try
-            Dim cnx As OleDbConnection = New OleDbConnection()
             Dim cmd As OleDbCommand = New OleDbCommand()
             Dim da As OleDbDataAdapter = New OleDbDataAdapter()
             Dim ds As DataSet = New DataSet()
@@ -916,7 +916,7 @@ Partial Public Class Accueil
 
             End If
         Catch ex2 As Exception
-
+            cnx.Close()
         End Try
 
     End Function

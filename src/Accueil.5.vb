@@ -664,6 +664,7 @@ Partial Public Class Accueil
             If rep.StatusCode = Net.HttpStatusCode.OK Then resultat = True
             rep.Close()
         Catch ex As Net.WebException
+            If ex.Response IsNot Nothing Then ex.Response.Close()
         Catch ex As Exception
         End Try
         Return resultat
@@ -690,6 +691,7 @@ Partial Public Class Accueil
             If rep.StatusCode = Net.HttpStatusCode.OK Then resultat = True
             rep.Close()
         Catch ex As Net.WebException
+            If ex.Response IsNot Nothing Then ex.Response.Close()
         Catch ex As Exception
         End Try
         Return resultat

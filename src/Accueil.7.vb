@@ -151,6 +151,7 @@ Partial Public Class Accueil
 
             If IsError = False Then
                 MsgBox("Cette fonction nécessite " & If(ParExcel, "Microsoft Excel", "OpenOffice Calc") & " sur votre PC." & vbCrLf & "Vérifiez que l'application est correctement installée.")
+                conn.Close()
                 Exit Sub
             End If
             Dim fi As New FileInfo(FichierAImporter)
@@ -172,6 +173,7 @@ Partial Public Class Accueil
                 End If
             Catch ee1 As Exception
                 MsgBox("format de fichier non valide")
+                conn.Close()
                 Exit Sub
             End Try
             Me.SaveEnregistrement()
@@ -193,6 +195,8 @@ Partial Public Class Accueil
             Do
 
                 IT1 = 0
+                ' Each candidate row is scanned from no match, so a caption row's matches don't carry into the title row.
+                LienExt = 0 : i2 = 0 : i3 = 0 : i4 = 0 : i6 = 0 : i7 = 0 : ClasseurExt = 0 : DateEXT = 0 : AnneeEXT = 0 : PageExt = 0 : RanExt = 0 : PosiExt = 0 : DeviseExt = 0 : CategorieExt = 0 : EpoqueExt = 0 : ValESTEXT = 0 : PrixEXT = 0 : PoidExt = 0 : LieuEXT = 0 : GraveurEXt = 0 : Diamètreext = 0 : TirageEXT = 0 : ParticulariteExt = 0 : AtelierEXT = 0 : quantite = 0 : PersoEXT = 0
 
                 ' Scans one candidate title row from column A up to index 79, skipping blank
                 ' cells. Each match is stored as the column index plus one, so 0 still means the
@@ -635,9 +639,10 @@ ctn:
             Catch ex As Exception
             End Try
 
-            ' The closing message appears only when the rows attempted minus the failed inserts is
-            ' above zero.
-            If (LigneDeb - 2 - Dejaver) > 0 Then AfficherTout(True) : MsgBox(Str(LigneDeb - 2) & " ligne(s) importée(s) avec succès")
+            ' The closing message counts the rows attempted minus the failed inserts, and appears
+            ' only when that is above zero.
+            If (LigneDeb - 2 - Dejaver) > 0 Then AfficherTout(True) : MsgBox(Str(LigneDeb - 2 - Dejaver) & " ligne(s) importée(s) avec succès")
         End If
+        conn.Close()
     End Sub
 End Class

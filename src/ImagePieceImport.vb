@@ -30,9 +30,9 @@ Public Class ImagePieceImport
             PictureBoxPiece.SizeMode = PictureBoxSizeMode.Zoom
         End If
 
-        ' Any image taller than 600 is capped by height. For example, 450x900 gives a ratio of 0.5
-        ' and a 300x600 box.
-        If ImagePieceImport.Height > 600 Then
+        ' Any other image taller than 600 is capped by height. For example, 450x900 gives a ratio
+        ' of 0.5 and a 300x600 box.
+        If ImagePieceImport.Height > 600 And ImagePieceImport.Height >= ImagePieceImport.Width Then
             Dim RatW_H As Single = ImagePieceImport.Width / ImagePieceImport.Height
             PictureBoxPiece.Height = 600
             PictureBoxPiece.Width = 600 * RatW_H

@@ -53,20 +53,23 @@ Public Class EchangesTests
     <Fact>
     Public Sub Import_depuis_Calc_titres_en_ligne_1_et_depuis_Excel_titres_en_ligne_2()
         Dim f As Accueil = Demarrer()
-        Repondre(Fichier(Classeur("ligne1.ods", {"Pays", "Désignation", "Année", "Métal"}, {"France", "10 francs", "1950", "Argent"}, {"Belgique", "5 francs", "1960"})), Lu("OK"))
+        ' Une ligne que la base refuse n'est pas comptée parmi les lignes importées.
+        Ecrire("CREATE TRIGGER refus BEFORE INSERT ON Monnaie WHEN NEW.Pays = 'Atlantide' BEGIN SELECT RAISE(ABORT, 'refus'); END")
+        Repondre(Fichier(Classeur("ligne1.ods", {"Pays", "Désignation", "Année", "Métal"}, {"France", "10 francs", "1950", "Argent"}, {"Atlantide"}, {"Belgique", "5 francs", "1960"})), Lu("OK"))
         f.ImporterDepuisOpenOfficeCalcToolStripMenuItem.PerformClick()
         Assert.True(Vu(" 2 ligne(s) importée(s) avec succès"))
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM Monnaie WHERE Pays = 'France' AND [Val faciale] = '10 francs' AND [Année] = '1950' AND [Matière] = 'Argent' AND COL_TYPE = 'Collection Demo'"))
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM [Matière] WHERE [Matière] = 'Argent'"))
 
-        ' Une légende seule en B1 (qui contient pourtant « pays ») au-dessus des titres : les titres sont en ligne 2.
+        ' Une légende seule en B1 (qui contient pourtant « classeur ») au-dessus des titres : les titres sont en ligne 2,
+        ' et la colonne B n'y est pas lue comme classeur.
         Dim avant As Long = Lire("SELECT COUNT(*) FROM Monnaie")
         f = Demarrer(neuf:=False)
-        Repondre(Fichier(Classeur("ligne2.xlsx", {"", "Mes pays d'Europe"}, {"Pays", "Devise", "Année", "Quantité"}, {"Italie", "Lire", "1970", "3"}, {"Espagne", "Peseta", "1980", "1"})), Lu("OK"))
+        Repondre(Fichier(Classeur("ligne2.xlsx", {"", "Mon classeur d'Europe"}, {"Pays", "Devise", "Année", "Quantité"}, {"Italie", "Lire", "1970", "3"}, {"Espagne", "Peseta", "1980", "1"})), Lu("OK"))
         f.ImporterDepuisUnFichierExcelToolStripMenuItem.PerformClick()
         Assert.Equal(avant + 2, Lire("SELECT COUNT(*) FROM Monnaie"))
         Assert.Equal(1L, Lire("SELECT COUNT(*) FROM Monnaie WHERE Pays = 'Italie' AND Devises = 'Lire' AND [Année] = '1970' AND Qtite = 3"))
-        Assert.Equal(0L, Lire("SELECT COUNT(*) FROM Monnaie WHERE Pays LIKE '%Europe%' OR Pays = 'Pays'"))
+        Assert.Equal(0L, Lire("SELECT COUNT(*) FROM Monnaie WHERE Pays LIKE '%Europe%' OR Pays = 'Pays' OR Classeur = 'Lire'"))
         Assert.Contains(f.MonnaieDataGridView.Rows.Cast(Of DataGridViewRow)(), Function(r) r.Cells("NamePays").Value.ToString() = "Espagne")
         Fermer()
     End Sub

@@ -61,6 +61,16 @@ Public Class FichesTests
         Assert.Equal("Atlantide", Lire("SELECT Pays FROM Monnaie WHERE Seq = 3"))
         Assert.Equal("1900", Lire("SELECT [Année] FROM Monnaie WHERE Seq = 3"))
         Assert.Equal("Belle pièce", Lire("SELECT Notes FROM Monnaie WHERE Seq = 3"))
+        ' Une base qui refuse l'écriture : l'échec est dit, et la saisie part au prochain enregistrement.
+        Lire("CREATE TRIGGER refus BEFORE UPDATE ON Monnaie BEGIN SELECT RAISE(ABORT, 'base verrouillée'); END")
+        f.AnnéeTextBox.Text = "1901"
+        Repondre(Lu("OK"))
+        f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.Contains("n'ont pas pu être enregistrées", Messages.Single())
+        Lire("DROP TRIGGER refus")
+        Messages.Clear()
+        f.EnregistrerToolStripMenuItem.PerformClick()
+        Assert.Equal("1901", Lire("SELECT [Année] FROM Monnaie WHERE Seq = 3"))
 
         ' Supprimer demande confirmation : Non garde la fiche, Oui l'enlève de la base.
         f.MonnaieBindingSource.Position = 1
@@ -76,7 +86,7 @@ Public Class FichesTests
         f = Demarrer(neuf:=False)
         Assert.Equal(2, f.MonnaieDataGridView.RowCount)
         f.BindingNavigatorMoveLastItem.PerformClick()
-        Assert.Equal("1900", f.AnnéeTextBox.Text)
+        Assert.Equal("1901", f.AnnéeTextBox.Text)
         f.QuitterToolStripMenuItem.PerformClick()
         Assert.True(f.IsDisposed OrElse Not f.Visible)
         Fermer()

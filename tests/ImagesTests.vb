@@ -170,7 +170,7 @@ Public Class ImagesTests
         f.NouvelEnregistrement()
         f.SaveEnregistrement()
         f.MonnaieBindingSource.Position = 1
-        Charger(f.ButtonDossierAvers, Fabriquer("a.png", 60, 40, Color.Red, Color.Red))
+        Charger(f.ButtonDossierAvers, Fabriquer("a.png", 1400, 700, Color.Red, Color.Red))
         Charger(f.ButtonDossierRevers, Fabriquer("r.png", 50, 50, Color.Blue, Color.Blue))
         Dim lignes As New List(Of String)
         Repondre(Sub(r As Form)
@@ -182,17 +182,18 @@ Public Class ImagesTests
         f.ImagesParLignesToolStripMenuItem.PerformClick()
         Assert.Equal({"1:False:False", "2:True:True"}, lignes)
 
-        ' La fenêtre d'import montre les faces de la fiche ; un clic ouvre la face en grand, puis l'autre.
+        ' La fenêtre d'import montre les faces de la fiche ; un clic ouvre la face en grand (une image plus large que
+        ' haute garde 600 de large), puis l'autre.
         Dim vues As New List(Of String)
         f.FrmNAV.FrmIMPORT.Show()
         Repondre(Sub(d As Form)
-                     vues.Add(d.Text)
+                     vues.Add(d.Text & ":" & Controles(d).First(Function(c) c.Name = "PictureBoxPiece").Width)
                      Clic(Controles(d).First(Function(c) c.Name = "LabelAversRevers"))
                      vues.Add(d.Text & ":" & f.AFFICHE_AVERS_REVERS)
                      Clic(Controles(d).First(Function(c) c.Name = "LabelFermer"))
                  End Sub)
         Clic(f.FrmNAV.FrmIMPORT.PictureBoxAvers)
-        Assert.Equal({"AVERS", "REVERS:revers"}, vues)
+        Assert.Equal({"AVERS:600", "REVERS:revers"}, vues)
         Fermer()
     End Sub
 
