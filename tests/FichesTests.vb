@@ -62,12 +62,12 @@ Public Class FichesTests
         Assert.Equal("1900", Lire("SELECT [Année] FROM Monnaie WHERE Seq = 3"))
         Assert.Equal("Belle pièce", Lire("SELECT Notes FROM Monnaie WHERE Seq = 3"))
         ' Une base qui refuse l'écriture : l'échec est dit, et la saisie part au prochain enregistrement.
-        Lire("CREATE TRIGGER refus BEFORE UPDATE ON Monnaie BEGIN SELECT RAISE(ABORT, 'base verrouillée'); END")
+        f.ExecuterSQL("CREATE TRIGGER refus BEFORE UPDATE ON Monnaie BEGIN SELECT RAISE(ABORT, 'base verrouillée'); END")
         f.AnnéeTextBox.Text = "1901"
         Repondre(Lu("OK"))
         f.EnregistrerToolStripMenuItem.PerformClick()
         Assert.Contains("n'ont pas pu être enregistrées", Messages.Single())
-        Lire("DROP TRIGGER refus")
+        f.ExecuterSQL("DROP TRIGGER refus")
         Messages.Clear()
         f.EnregistrerToolStripMenuItem.PerformClick()
         Assert.Equal("1901", Lire("SELECT [Année] FROM Monnaie WHERE Seq = 3"))
