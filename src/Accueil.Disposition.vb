@@ -88,9 +88,9 @@ Partial Public Class Accueil
         PersonnaliserToolStripMenuItem.Checked = AUTORISER_DRAG
     End Sub
 
-    ' Champs sans groupe propre dans Accueil.8 : chacun se déplace avec son libellé, et la liste avec son bouton
-    ' qui garde son écart quand on l'étire. CouleurComboBox (appui et mouvement dans Accueil.8) finit ici,
-    ' TextBoxLien (mouvement et relâchement dans Accueil.8) commence ici.
+    ' Champs sans groupe propre dans Accueil.DeplacementChamps : chacun se déplace avec son libellé, et la liste avec son bouton
+    ' qui garde son écart quand on l'étire. CouleurComboBox (appui et mouvement dans Accueil.DeplacementChamps) finit ici,
+    ' TextBoxLien (mouvement et relâchement dans Accueil.DeplacementChamps) commence ici.
     Private Sub Champ_MouseDown(sender As Object, e As MouseEventArgs) Handles AnnéeTextBox.MouseDown, DevisesComboBox.MouseDown, IDTextBox.MouseDown, PrixAchatTextBox.MouseDown, txtboxNbTirages.MouseDown, TextBoxLien.MouseDown
         If Not AUTORISER_DRAG Then Exit Sub
         If e.Button = MouseButtons.Left Then
