@@ -220,7 +220,7 @@ Partial Public Class Accueil
 
     Public Function MettreAjourTableCategorie(ByVal valeur As String) As Boolean
         If Not AjouterALaListe("Categorie", valeur) Then Return False
-        RafraichirListeStatut()
+        RafraichirListeCategorie()
         Return True
     End Function
 

@@ -178,7 +178,7 @@ Partial Public Class Accueil
         If MsgBox("Le champ " & ListeChamps.Text & " des " & Fiches.Count & " fiche(s) de la liste va prendre la valeur """ & Valeur.Text & """." & vbCrLf & "Confirmez-vous la modification ?", vbYesNo + vbQuestion, "Modifications en masse") <> MsgBoxResult.Yes Then Exit Sub
         ' Une valeur d'une liste de choix y est ajoutée, comme à l'import.
         Dim Listes As New Dictionary(Of String, Action) From {{"Pays", AddressOf RafraichirListePays}, {"Devises", AddressOf RafraichirListeDevises},
-            {"Categorie", AddressOf RafraichirListeStatut}, {"Epoque", AddressOf RafraichirListeEpoque}, {"Matière", AddressOf RafraichirListeMatiere}, {"Etat", AddressOf RafraichirListeCondition}}
+            {"Categorie", AddressOf RafraichirListeCategorie}, {"Epoque", AddressOf RafraichirListeEpoque}, {"Matière", AddressOf RafraichirListeMatiere}, {"Etat", AddressOf RafraichirListeCondition}}
         Dim Texte As String = Valeur.Text
         If Listes.ContainsKey(Champ) AndAlso Texte <> "" Then
             Texte = RemplacerCrochet(Texte)

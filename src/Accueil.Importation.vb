@@ -627,7 +627,7 @@ ctn:
             ' Each list reloads only if this import added a value to it.
             If NewPays Then RafraichirListePays()
             If NewDevise Then RafraichirListeDevises()
-            If NewCategorie Then RafraichirListeStatut()
+            If NewCategorie Then RafraichirListeCategorie()
             If NexEpoque Then RafraichirListeEpoque()
             If NewMatiere Then RafraichirListeMatiere()
             If NewCondition Then RafraichirListeCondition()

@@ -29,7 +29,7 @@ Partial Public Class Accueil
     ''' <summary>
     ''' Clears RECHARGER_CATEGORIE and reloads the Categorie table.
     ''' </summary>
-    Sub RafraichirListeStatut()
+    Sub RafraichirListeCategorie()
         RECHARGER_CATEGORIE = False
         Me.CategorieTableAdapter.Fill(Me.MonnaieDBDataSet.Categorie)
         Me.CategorieTableAdapter.Dispose()
