@@ -4,27 +4,27 @@ Public Class ImagePieceImport
 
     Dim bouton As Boolean
 
-    Private Sub ImagePiece_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ImagePieceImport_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         bouton = False
 #Disable Warning BC42016 ' Conversion de 'Double' en 'Single'.
         ' AutoSize gives the box the image's own size unless a cap below switches it to Zoom.
         PictureBoxPiece.SizeMode = PictureBoxSizeMode.AutoSize
-        Dim ImagePieceImport As Image
+        Dim ImageImportee As Image
 
         ' Accueil.AFFICHE_AVERS_REVERS must be "avers" or "revers", and the matching import image
         ' must be set, because the size checks below read that image directly.
         Select Case Accueil.AFFICHE_AVERS_REVERS
             Case "avers"
-                ImagePieceImport = Accueil.FrmNAV.FrmIMPORT.PictureBoxAvers.Image()
+                ImageImportee = Accueil.FrmNAV.FrmIMPORT.PictureBoxAvers.Image()
             Case "revers"
-                ImagePieceImport = Accueil.FrmNAV.FrmIMPORT.PictureBoxRevers.Image()
+                ImageImportee = Accueil.FrmNAV.FrmIMPORT.PictureBoxRevers.Image()
         End Select
 
         ' Only images wider than tall are capped by width. For example, 1000x500 gives a ratio of
         ' 2 and a 600x300 box.
-        If ImagePieceImport.Width > 600 And ImagePieceImport.Width > ImagePieceImport.Height Then
-            Dim RatW_H As Single = ImagePieceImport.Width / ImagePieceImport.Height
+        If ImageImportee.Width > 600 And ImageImportee.Width > ImageImportee.Height Then
+            Dim RatW_H As Single = ImageImportee.Width / ImageImportee.Height
             PictureBoxPiece.Width = 600
             PictureBoxPiece.Height = 600 / RatW_H
             PictureBoxPiece.SizeMode = PictureBoxSizeMode.Zoom
@@ -32,8 +32,8 @@ Public Class ImagePieceImport
 
         ' Any other image taller than 600 is capped by height. For example, 450x900 gives a ratio
         ' of 0.5 and a 300x600 box.
-        If ImagePieceImport.Height > 600 And ImagePieceImport.Height >= ImagePieceImport.Width Then
-            Dim RatW_H As Single = ImagePieceImport.Width / ImagePieceImport.Height
+        If ImageImportee.Height > 600 And ImageImportee.Height >= ImageImportee.Width Then
+            Dim RatW_H As Single = ImageImportee.Width / ImageImportee.Height
             PictureBoxPiece.Height = 600
             PictureBoxPiece.Width = 600 * RatW_H
             PictureBoxPiece.SizeMode = PictureBoxSizeMode.Zoom
@@ -42,12 +42,12 @@ Public Class ImagePieceImport
         Select Case Accueil.AFFICHE_AVERS_REVERS
 
             Case "avers"
-                PictureBoxPiece.Image = ImagePieceImport
+                PictureBoxPiece.Image = ImageImportee
                 Me.Text = "AVERS"
                 LabelAversRevers.Text = "Revers >>"
 
             Case "revers"
-                PictureBoxPiece.Image = ImagePieceImport
+                PictureBoxPiece.Image = ImageImportee
                 Me.Text = "REVERS"
                 LabelAversRevers.Text = "<< Avers"
 
@@ -57,11 +57,11 @@ Public Class ImagePieceImport
 
     End Sub
 
-    Private Sub AversPictureBox_Click(sender As Object, e As EventArgs) Handles PictureBoxPiece.Click
+    Private Sub PictureBoxPiece_Click(sender As Object, e As EventArgs) Handles PictureBoxPiece.Click
 
 
     End Sub
-    Private Sub AversPictureBox_Resize(sender As Object, e As EventArgs) Handles PictureBoxPiece.Resize
+    Private Sub PictureBoxPiece_Resize(sender As Object, e As EventArgs) Handles PictureBoxPiece.Resize
 
         ' The form follows the box size plus margins for borders and the link row, and is kept
         ' within Accueil.Height / 4.5 and Accueil's size. For example, a 600x300 box with Accueil

@@ -19,8 +19,7 @@ Public Class TelechargerAccessDatabaseEngine
         Else
             ''creer le dossier sc dans le dossier temp
             Dim di As New DirectoryInfo(Path.GetTempPath())
-            Dim diSubDir As DirectoryInfo
-            diSubDir = di.CreateSubdirectory("sc")
+            di.CreateSubdirectory("sc")
         End If
         TRAITEMENT_EN_COURS = False
     End Sub
@@ -33,31 +32,31 @@ Public Class TelechargerAccessDatabaseEngine
         End If
         TRAITEMENT_EN_COURS = True
         Me.TopMost = False
-        Dim NOM_FICHIER_X64 As String
+        Dim NOM_FICHIER_TELECHARGE As String
         If Environment.Is64BitOperatingSystem = True Then
             If GetSetting("DataHh", "ListItem", "OLE_VERSION", "2016") = "2016" Then ''INSTALLER ACCESS 2010 par defaut (SI on relance apres avoir installe Acess 2010 alors on doit installer Access 2016)
-                NOM_FICHIER_X64 = "AccessDatabaseEngine_X64.exe"
+                NOM_FICHIER_TELECHARGE = "AccessDatabaseEngine_X64.exe"
                 Accueil.EnvoyerPHP_async("Demande_Telechargement_Access_Database_Engine_2010", "64bits")
                 SaveSetting("DataHh", "ListItem", "OLE_VERSION", "2010")
                 VERSION_INSTALLEE = "2010"
             Else
-                NOM_FICHIER_X64 = "accessdatabaseengine_2016_X64.exe"
+                NOM_FICHIER_TELECHARGE = "accessdatabaseengine_2016_X64.exe"
                 Accueil.EnvoyerPHP_async("Demande_Telechargement_Access_Database_Engine_2016", "64bits")
                 SaveSetting("DataHh", "ListItem", "OLE_VERSION", "2016")
                 VERSION_INSTALLEE = "2016"
             End If
         Else
-            NOM_FICHIER_X64 = "AccessDatabaseEngine_x32.exe"
+            NOM_FICHIER_TELECHARGE = "AccessDatabaseEngine_x32.exe"
             Accueil.EnvoyerPHP_async("Demande_Telechargement_Access_Database_Engine_2010", "32bits")
             VERSION_INSTALLEE = "2010"
         End If
         httpclient = New WebClient
         AddHandler httpclient.DownloadFileCompleted, AddressOf Downloaded
-        AddHandler httpclient.DownloadProgressChanged, AddressOf dpc
+        AddHandler httpclient.DownloadProgressChanged, AddressOf ProgressionTelechargement
 
         Try
             'Telechargement 
-            httpclient.DownloadFileAsync(New Uri("https://www.downloads-server.example/" & NOM_FICHIER_X64), Path.GetTempPath() & "sc\AccessDatabaseEngine.exe")
+            httpclient.DownloadFileAsync(New Uri("https://www.downloads-server.example/" & NOM_FICHIER_TELECHARGE), Path.GetTempPath() & "sc\AccessDatabaseEngine.exe")
 
         Catch ex As Exception
             Accueil.EnvoyerPHP_async("Erreur1_telechargement_Access_Database_Engine" & VERSION_INSTALLEE, ex.Message)
@@ -67,7 +66,7 @@ Public Class TelechargerAccessDatabaseEngine
     End Sub
 
     'MAJ LABEL POURCENTAGE ET PROGRESS BAR
-    Private Sub dpc(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
+    Private Sub ProgressionTelechargement(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
         LabelPourcent.Text = e.ProgressPercentage & "%"
         ProgressBar1.Value = e.ProgressPercentage
     End Sub
