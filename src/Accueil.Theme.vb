@@ -65,9 +65,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.Black Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.FromArgb(205, 205, 205) Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             ' Same override rule and indexes as theme 0. Only the fallback colours differ.
             Case 1
                 'Bleu / Blanc / Vert
@@ -81,9 +78,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.FromArgb(88, 86, 44) Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.FromArgb(167, 167, 167) Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.WhiteSmoke
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 2
                 'Défaut
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.FromArgb(247, 251, 200) Else BackColor = Color.FromArgb(CInt(CFond))
@@ -96,9 +90,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.Black Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.Silver Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.WhiteSmoke
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 3
                 'Style Clair
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.White Else BackColor = Color.FromArgb(CInt(CFond))
@@ -111,9 +102,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.Black Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.LightGray Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 4
                 'Style Light
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.White Else BackColor = Color.FromArgb(CInt(CFond))
@@ -126,9 +114,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.Maroon Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.DarkGray Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 5
                 'Style Dark
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.FromArgb(54, 54, 54) Else BackColor = Color.FromArgb(CInt(CFond))
@@ -141,9 +126,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.FromArgb(0, 0, 128) Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.FromArgb(192, 192, 192) Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.LightGray
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 6
                 'Faux noir
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.DimGray Else BackColor = Color.FromArgb(CInt(CFond))
@@ -156,9 +138,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.Black Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.DarkGray Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             Case 7
                 'Style Calculate (ajout v.3.2.1 Avril 2021)
                 If CFond = "" Or CHECK_COULEUR(1) = False Then BackColor = Color.Khaki Else BackColor = Color.FromArgb(CInt(CFond))
@@ -171,9 +150,6 @@ Partial Public Class Accueil
                 If CTexteCellule2 = "" Or CHECK_COULEUR(8) = False Then CouleurTexteCellule2 = Color.SaddleBrown Else CouleurTexteCellule2 = Color.FromArgb(CInt(CTexteCellule2))
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.Silver Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
-
-                'Autres couleurs
-                GoTo AutresCouleurs
             ' Any NumTheme outside 0 to 7, negative values included, lands here. Its defaults
             ' differ from theme 0 even though the label text is the same.
             Case Else
@@ -189,14 +165,7 @@ Partial Public Class Accueil
                 If CGrille = "" Or CHECK_COULEUR(9) = False Then CouleurGrille = Color.White Else CouleurGrille = Color.FromArgb(CInt(CGrille))
                 CouleurStatus = Color.White
 
-                'Autres couleurs
-                GoTo AutresCouleurs
-
         End Select
-
-' Every case jumps here, and the label sits right after End Select. The GoTo lines therefore land
-' where execution would arrive anyway.
-AutresCouleurs:
 
         ' Me.Controls holds only the form's direct children. Labels, check boxes and fields nested
         ' inside a container are not reached by this loop.

@@ -87,14 +87,11 @@ Partial Public Class Accueil
         ' after the collection table has loaded below.
         If GetSetting("DataHh", "ListItem", "SUCCES", "N") <> "Y" Then
 
-            Dim exist As Boolean
-
             If registry_exist("SOFTWARE\Microsoft\Office\14.0\Access Connectivity Engine\Engines\ACE") = True Then
 
                 Bits = "REGISTRY_:ACE.2010_PRESENT"
 
             Else
-                exist = True
                 If registry_exist("SOFTWARE\Microsoft\Office\16.0\Access Connectivity Engine\Engines\ACE") = True Then
 
                     Bits = "REGISTRY_:ACE.2010_ABSENT_et_ACE.2016_PRESENT"
@@ -347,11 +344,11 @@ Partial Public Class Accueil
         BACK_COULEUR_IMAGE = GetSetting("DataHh", "ListItem", "CFI", "Blanc")
 
         For i As Integer = 1 To 9
-            Dim Est As String = Trim(i.ToString)
+            Dim IndiceCouleur As String = i.ToString
             ' Colours CO1 to CO9 are read as text. A CCO flag counts as checked only when it is
             ' exactly "1".
-            COULEUR(Est) = GetSetting("DataHh", "ListItem", "CO" & Est, "")
-            CHECK_COULEUR(Est) = (GetSetting("DataHh", "ListItem", "CCO" & Est, "0") = "1")
+            COULEUR(IndiceCouleur) = GetSetting("DataHh", "ListItem", "CO" & IndiceCouleur, "")
+            CHECK_COULEUR(IndiceCouleur) = (GetSetting("DataHh", "ListItem", "CCO" & IndiceCouleur, "0") = "1")
         Next
 
         Dim Revenir_Defaut As String
@@ -449,7 +446,7 @@ Partial Public Class Accueil
 
         ' The search box is aligned on TextBoxCollecCourante, so this must follow that control's
         ' width scaling.
-        PictureBoxSearch.Left = TextBoxCollecCourante.Left - PictureBoxSearch.Width + 0
+        PictureBoxSearch.Left = TextBoxCollecCourante.Left - PictureBoxSearch.Width
         TextBoxSearch.Left = TextBoxCollecCourante.Left
         TextBoxSearch.Width = TextBoxCollecCourante.Width + 2
 
