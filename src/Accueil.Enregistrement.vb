@@ -171,8 +171,6 @@ Partial Public Class Accueil
 
         Dim VariableCourante As String
 
-        Dim ChampTextvide As Object
-
         ModifOn_Devise = False
         ModifOn_Matiere = False
         ModifOn_Pays = False
@@ -183,8 +181,7 @@ Partial Public Class Accueil
         ' Assigning a space and then the empty text raises TextChanged twice. Handlers and
         ' bindings of an empty box therefore run before the save, even though its text ends as it
         ' started.
-        ChampTextvide = txtboxNbTirages.Text
-        If ChampTextvide.ToString.Length = 0 Then
+        If txtboxNbTirages.Text.Length = 0 Then
             Try
                 txtboxNbTirages.Text = " "
                 txtboxNbTirages.Text = ""
@@ -193,8 +190,7 @@ Partial Public Class Accueil
             End Try
         End If
 
-        ChampTextvide = TextBoxParticularite.Text
-        If ChampTextvide.ToString.Length = 0 Then
+        If TextBoxParticularite.Text.Length = 0 Then
             Try
                 TextBoxParticularite.Text = " "
                 TextBoxParticularite.Text = ""
@@ -203,7 +199,7 @@ Partial Public Class Accueil
             End Try
         End If
 
-        If Valeur_facialeTextBox.Text.ToString.Length = 0 Then
+        If Valeur_facialeTextBox.Text.Length = 0 Then
             Try
                 Valeur_facialeTextBox.Text = " "
                 Valeur_facialeTextBox.Text = ""
@@ -344,16 +340,16 @@ Partial Public Class Accueil
             MonnaieTableAdapter.Update(MonnaieDBDataSet.Monnaie)
             maj_total()
 
-            Dim VAR_IN As Integer
+            Dim DernierSeq As Integer
             'Sauvegarde des données entrées en base pour aversion 8
-            VAR_IN = CInt(MonnaieTableAdapter.ScalarQuery(NOM_COLLEC_COURANTE))
+            DernierSeq = CInt(MonnaieTableAdapter.ScalarQuery(NOM_COLLEC_COURANTE))
             Try
                 ' Tried a second time on failure. If that also fails, the sequence is left as it
                 ' was.
-                SequenceTableAdapter.MettreAJourSequence(VAR_IN, NOM_COLLEC_COURANTE)
+                SequenceTableAdapter.MettreAJourSequence(DernierSeq, NOM_COLLEC_COURANTE)
             Catch ex As Exception
                 Try
-                    SequenceTableAdapter.MettreAJourSequence(VAR_IN, NOM_COLLEC_COURANTE)
+                    SequenceTableAdapter.MettreAJourSequence(DernierSeq, NOM_COLLEC_COURANTE)
                 Catch ex2 As Exception
 
                 End Try
@@ -394,15 +390,15 @@ Partial Public Class Accueil
             ' Reports which checks failed and the grid row count, before any repair is made.
             EnvoyerPHP_async("PB_INTEGRITE_REDEMARRAGE", "LigneVides:" & CStr(Lignes_Vides) & "|Doublons: " & CStr(Doublons_Presents) & "|Nb_fiches_grille:" & CStr(MonnaieDataGridView.RowCount))
             Integrite = False
-            Dim VAR_IN As Integer = 0
+            Dim NbFiches As Integer = 0
             If (Doublons_Presents) Then
                 'Si l'appel est saturé
                 Try
                     ' The count is tried twice. A second failure is not caught and leaves this
                     ' function with the exception before any repair is done.
-                    VAR_IN = MonnaieTableAdapter.CountDeMonnaie()
+                    NbFiches = MonnaieTableAdapter.CountDeMonnaie()
                 Catch ex As Exception
-                    VAR_IN = MonnaieTableAdapter.CountDeMonnaie()
+                    NbFiches = MonnaieTableAdapter.CountDeMonnaie()
                 End Try
             End If
             MsgBox("Le logiciel a rencontré une erreur, et va réparer automatiquement les données", MsgBoxStyle.Critical, "Redemarrage nécessaire")
@@ -419,9 +415,9 @@ Partial Public Class Accueil
             End If
 
             If (Doublons_Presents) Then
-                ' The progress window appears only when the count is above 600. VAR_IN is read
+                ' The progress window appears only when the count is above 600. NbFiches is read
                 ' only when duplicates were found.
-                If (VAR_IN > 600) Then
+                If (NbFiches > 600) Then
                     LAB1 = "Réparation en cours"
                     LAB2 = "Veuillez patienter pendant que le système répare la base"
                     ReparationEnCours.Show()
@@ -569,8 +565,6 @@ Partial Public Class Accueil
     End Function
 
     Private Function EcrireFlagNum2EnBase(ByVal CollecCourante As String, ByVal CurentSeq As Integer) As Boolean
-        Dim CurrentFlagNum2 As Boolean
-
         Dim cnx As OleDbConnection = New OleDbConnection()
         Dim cmd As OleDbCommand = New OleDbCommand()
         Dim da As OleDbDataAdapter = New OleDbDataAdapter()
@@ -600,7 +594,7 @@ Partial Public Class Accueil
         cmd.UpdatedRowSource = UpdateRowSource.Both
         cnx.Close()
         'Controle approximatif a l'ecriture
-        Return CurrentFlagNum2
+        Return False
     End Function
 
 
