@@ -118,16 +118,16 @@ Partial Public Class Accueil
 
                 Dim FontCadre As New Font("Arial", 14, System.Drawing.FontStyle.Bold)
                 Dim SolidBrushCadre As New SolidBrush(Color.MidnightBlue)
-                Dim drawRectangle As Single = 60
-                Dim drawTextAreaDroite As Single = 80
+                Dim gaucheCadre As Single = 60
+                Dim hautCadre As Single = 80
                 Dim largeurCadre As Single = 700
                 Dim hauteurCadre As Single = 25
-                Dim drawRectangleF As RectangleF = New RectangleF(drawRectangle, drawTextAreaDroite, largeurCadre, hauteurCadre)
+                Dim drawRectangleF As RectangleF = New RectangleF(gaucheCadre, hautCadre, largeurCadre, hauteurCadre)
                 Dim drawRectanglePen As Pen = New Pen(Color.DarkGray)
 
                 ' Title box at (60, 80), 700 wide and 25 high; pictures and fields start below it
                 ' at y 130.
-                e.Graphics.DrawRectangle(drawRectanglePen, drawRectangle, drawTextAreaDroite, largeurCadre, hauteurCadre)
+                e.Graphics.DrawRectangle(drawRectanglePen, gaucheCadre, hautCadre, largeurCadre, hauteurCadre)
                 Dim drawFormatDroit As New StringFormat
                 drawFormatDroit.Alignment = StringAlignment.Near 'médian, près, loin
                 TexteDansCadre(e.Graphics, Lib_Ident, FontCadre, SolidBrushCadre, drawRectangleF, drawFormatDroit)
@@ -286,11 +286,11 @@ Partial Public Class Accueil
             ' Without the notes field nothing is paginated, HasMorePages stays False and the sheet
             ' is one page.
             If b_IsItemListChecked(28) Then
-                Dim drawRectangle As Single = 75
-                Dim Droite_Libelle_H As Single = PaperWidth - 150
+                Dim gaucheNotes As Single = 75
+                Dim largeurNotes As Single = PaperWidth - 150
                 ' The notes area keeps 75 on each side and ends 80 above the paper bottom; on 850
                 ' x 1100 paper a continuation page gets a 700 x 940 rectangle.
-                Dim drawRectangleF As New RectangleF(drawRectangle, from_y, Droite_Libelle_H, PaperHeight - from_y - 100 + 20)
+                Dim drawRectangleF As New RectangleF(gaucheNotes, from_y, largeurNotes, PaperHeight - from_y - 100 + 20)
                 Dim drawText As String
                 Dim CharsFitted As Integer
                 Dim LinesFilled As Integer
@@ -381,10 +381,8 @@ Partial Public Class Accueil
     End Sub
     Function IsConnectedToInternet() As Boolean
 
-        Dim Connected As Boolean
         ' This reports only whether a network connection is up; no host is contacted.
-        Connected = My.Computer.Network.IsAvailable
-        Return Connected
+        Return My.Computer.Network.IsAvailable
 
     End Function
 
