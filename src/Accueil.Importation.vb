@@ -10,18 +10,13 @@ Partial Public Class Accueil
     ''' </summary>
     Private Sub ImporterListeDepuisOffice(Optional ByVal ParExcel As Boolean = False)
 
-        Dim STRAUTEUR As String = ""
-        Dim STRPAYS As String = ""
-        Dim STRDEVISE As String = ""
         Dim STRCATEGORIE As String = ""
         Dim STREPOQUE As String = ""
         Dim STRMATIERE As String = ""
         Dim STRETAT As String = ""
         Dim STRPARTICULARITE As String = ""
         Dim STRATELIER As String = ""
-        Dim STRTITRE As String = ""
         Dim STRCOMMENT As String = ""
-        Dim STRQTITE As String = ""
         Dim STRCLASSEUR As String = ""
         Dim STRGRAVEUR As String = ""
         Dim STRDIAMETRE As String = ""
@@ -39,25 +34,19 @@ Partial Public Class Accueil
         Dim strLien As String = ""
         Dim STRLIEU As String = ""
         Dim STRPERSO As String = ""
-        Dim STREXTENTETE As String = ""
-        Dim Montitre As String = ""
-        Dim Monauteur As String = ""
         Dim MonPays As String = ""
         Dim MonDevise As String = ""
         Dim QTE As Integer = 1
-        Dim Nquantite As String = ""
-        Dim Periode As String = ""
-        Dim Valeurf As String = ""
-        Dim strpartiedecollection As String
-        Dim str2 As String
-        Dim str3 As String
-        Dim str4 As String
+        Dim TexteLigne1 As String
+        Dim TexteLigne2 As String
+        Dim TexteLigne3 As String
+        Dim TexteLigne4 As String
         Dim LienExt As Integer
-        Dim i2 As Integer
-        Dim i3 As Integer
-        Dim i4 As Integer
-        Dim i6 As Integer
-        Dim i7 As Integer
+        Dim ValFacialeExt As Integer
+        Dim PaysExt As Integer
+        Dim MatiereExt As Integer
+        Dim EtatExt As Integer
+        Dim CommentExt As Integer
         Dim ClasseurExt As Integer
         Dim DateEXT As Integer
         Dim AnneeEXT As Integer
@@ -76,23 +65,18 @@ Partial Public Class Accueil
         Dim TirageEXT As Integer
         Dim ParticulariteExt As Integer
         Dim AtelierEXT As Integer
-        Dim quantite As Integer
+        Dim QuantiteExt As Integer
         Dim PersoEXT As Integer
-        Dim Dejaver As Integer = 0
-        Dim IT1 As Integer
-        Dim ItExt As String = ""
+        Dim NbLignesRefusees As Integer = 0
+        Dim ColonneTitre As Integer
         Dim LigneDeb As Integer = 2
-        Dim Limit2 As Integer
-        Dim ipal As Integer
-        Dim IPL As Integer
+        Dim NumFiche As Integer
         Dim TitreColonne As String
         Dim LigneTitre As Integer
-        Dim DejaverEx As Boolean
-        Dim PBerreur As Boolean = False
         Dim NewPays As Boolean = False
         Dim NewDevise As Boolean = False
         Dim NewCategorie As Boolean = False
-        Dim NexEpoque As Boolean = False
+        Dim NewEpoque As Boolean = False
         Dim NewMatiere As Boolean = False
         Dim NewCondition As Boolean = False
 
@@ -106,8 +90,7 @@ Partial Public Class Accueil
             conn.Open()
         End Try
 
-        Dim IsError As Boolean = True
-        Dim argsa = New Object() {}
+        Dim ApplicationTrouvee As Boolean = True
 
         'permet de récupérer le dernier chemin d'enregistrement
         Dim strfolter As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
@@ -130,14 +113,14 @@ Partial Public Class Accueil
 
             Dim objServiceManager
 
-            Dim SheetsCount As Integer
+            Dim NumColonne As Integer
             Dim oSheet2
 
             Dim objDesktop
 
             Try
                 ' Requires the OpenOffice UNO service manager, or Excel with ParExcel, through COM.
-                ' IsError becomes False when it cannot be created, which ends the import with a message.
+                ' ApplicationTrouvee becomes False when it cannot be created, which ends the import with a message.
                 If ParExcel Then
                     objDesktop = CreateObject("Excel.Application")
                 Else
@@ -146,10 +129,10 @@ Partial Public Class Accueil
                 End If
 
             Catch excep As Exception
-                IsError = False
+                ApplicationTrouvee = False
             End Try
 
-            If IsError = False Then
+            If ApplicationTrouvee = False Then
                 MsgBox("Cette fonction nécessite " & If(ParExcel, "Microsoft Excel", "OpenOffice Calc") & " sur votre PC." & vbCrLf & "Vérifiez que l'application est correctement installée.")
                 conn.Close()
                 Exit Sub
@@ -179,134 +162,133 @@ Partial Public Class Accueil
             Me.SaveEnregistrement()
 
             ' Counts the filled cells in columns B to F (indexes 1 to 5) of the first two rows.
-            ' SheetsCount is used only as a column index. The counts feed the caption test after
-            ' the title scan.
-            SheetsCount = 0
+            ' The counts feed the caption test after the title scan.
+            NumColonne = 0
             Dim nLigneT1 As Integer = 0
             Dim nLigneT2 As Integer = 0
-            While SheetsCount < 5
-                SheetsCount = SheetsCount + 1
-                If Trim(oSheet2.getcellbyposition(SheetsCount, 0).String) <> "" Then nLigneT1 = nLigneT1 + 1
-                If Trim(oSheet2.getcellbyposition(SheetsCount, 1).String) <> "" Then nLigneT2 = nLigneT2 + 1
+            While NumColonne < 5
+                NumColonne = NumColonne + 1
+                If Trim(oSheet2.getcellbyposition(NumColonne, 0).String) <> "" Then nLigneT1 = nLigneT1 + 1
+                If Trim(oSheet2.getcellbyposition(NumColonne, 1).String) <> "" Then nLigneT2 = nLigneT2 + 1
             End While
-            Dim Ncol As Integer = 1
+            Dim LigneCandidate As Integer = 1
 
 
             Do
 
-                IT1 = 0
+                ColonneTitre = 0
                 ' Each candidate row is scanned from no match, so a caption row's matches don't carry into the title row.
-                LienExt = 0 : i2 = 0 : i3 = 0 : i4 = 0 : i6 = 0 : i7 = 0 : ClasseurExt = 0 : DateEXT = 0 : AnneeEXT = 0 : PageExt = 0 : RanExt = 0 : PosiExt = 0 : DeviseExt = 0 : CategorieExt = 0 : EpoqueExt = 0 : ValESTEXT = 0 : PrixEXT = 0 : PoidExt = 0 : LieuEXT = 0 : GraveurEXt = 0 : Diamètreext = 0 : TirageEXT = 0 : ParticulariteExt = 0 : AtelierEXT = 0 : quantite = 0 : PersoEXT = 0
+                LienExt = 0 : ValFacialeExt = 0 : PaysExt = 0 : MatiereExt = 0 : EtatExt = 0 : CommentExt = 0 : ClasseurExt = 0 : DateEXT = 0 : AnneeEXT = 0 : PageExt = 0 : RanExt = 0 : PosiExt = 0 : DeviseExt = 0 : CategorieExt = 0 : EpoqueExt = 0 : ValESTEXT = 0 : PrixEXT = 0 : PoidExt = 0 : LieuEXT = 0 : GraveurEXt = 0 : Diamètreext = 0 : TirageEXT = 0 : ParticulariteExt = 0 : AtelierEXT = 0 : QuantiteExt = 0 : PersoEXT = 0
 
                 ' Scans one candidate title row from column A up to index 79, skipping blank
                 ' cells. Each match is stored as the column index plus one, so 0 still means the
                 ' column was not found. A later column with the same keyword replaces an earlier
                 ' one.
                 Do
-                    TitreColonne = LCase(Trim(oSheet2.getcellbyposition(IT1, Ncol - 1).String))
-                    While TitreColonne = "" And IT1 < 80
-                        IT1 = IT1 + 1
-                        TitreColonne = LCase(Trim(oSheet2.getcellbyposition(IT1, Ncol - 1).String))
+                    TitreColonne = LCase(Trim(oSheet2.getcellbyposition(ColonneTitre, LigneCandidate - 1).String))
+                    While TitreColonne = "" And ColonneTitre < 80
+                        ColonneTitre = ColonneTitre + 1
+                        TitreColonne = LCase(Trim(oSheet2.getcellbyposition(ColonneTitre, LigneCandidate - 1).String))
                     End While
                     ' Reaching index 80 ends the scan of this row.
-                    If Not (IT1 < 80) Then Exit Do
+                    If Not (ColonneTitre < 80) Then Exit Do
                     ' The tests run in this order and the first match wins. For example, a title
                     ' containing both "lien" and another keyword is taken as the link column.
                     If TitreColonne.Contains("lien") Then
-                        LienExt = IT1 + 1
+                        LienExt = ColonneTitre + 1
                     ElseIf TitreColonne.Contains("designation") Or TitreColonne.Contains("désignation") Or TitreColonne.Contains("aciale") Then
-                        i2 = IT1 + 1
+                        ValFacialeExt = ColonneTitre + 1
                     ElseIf TitreColonne.Contains("pays") Then
-                        i3 = IT1 + 1
+                        PaysExt = ColonneTitre + 1
                     Else
                         ' When a LIBELLE_ value is set, it replaces the built-in keyword for that
                         ' field and is compared in lower case. GoTo ctn skips the remaining tests
                         ' once such a field has matched.
                         If LIBELLE_METAL = "" Then
-                            If TitreColonne.Contains("metal") Or TitreColonne.Contains("métal") Then i4 = IT1 + 1 : GoTo ctn
+                            If TitreColonne.Contains("metal") Or TitreColonne.Contains("métal") Then MatiereExt = ColonneTitre + 1 : GoTo ctn
                         Else
-                            If TitreColonne.Contains(LCase(LIBELLE_METAL)) Then i4 = IT1 + 1 : GoTo ctn
+                            If TitreColonne.Contains(LCase(LIBELLE_METAL)) Then MatiereExt = ColonneTitre + 1 : GoTo ctn
                         End If
                         If LIBELLE_CONDITION = "" Then
-                            If TitreColonne.Contains("condition") Then i6 = IT1 + 1 : GoTo ctn
+                            If TitreColonne.Contains("condition") Then EtatExt = ColonneTitre + 1 : GoTo ctn
                         Else
-                            If TitreColonne.Contains(LCase(LIBELLE_CONDITION)) Then i6 = IT1 + 1 : GoTo ctn
+                            If TitreColonne.Contains(LCase(LIBELLE_CONDITION)) Then EtatExt = ColonneTitre + 1 : GoTo ctn
                         End If
                         If TitreColonne.Contains("commentaire") Or TitreColonne.Contains("comment") Then
-                            i7 = IT1 + 1
+                            CommentExt = ColonneTitre + 1
                         ElseIf TitreColonne.Contains("classeur") Then
-                            ClasseurExt = IT1 + 1
+                            ClasseurExt = ColonneTitre + 1
                         Else
                             If LIBELLE_DATEACQUISITION = "" Then
-                                If TitreColonne.Contains("date") Then DateEXT = IT1 + 1 : GoTo ctn
+                                If TitreColonne.Contains("date") Then DateEXT = ColonneTitre + 1 : GoTo ctn
                             Else
-                                If TitreColonne.Contains(LCase(LIBELLE_DATEACQUISITION)) Then DateEXT = IT1 + 1 : GoTo ctn
+                                If TitreColonne.Contains(LCase(LIBELLE_DATEACQUISITION)) Then DateEXT = ColonneTitre + 1 : GoTo ctn
                             End If
                             If TitreColonne.Contains("annee") Or TitreColonne.Contains("année") Then
-                                AnneeEXT = IT1 + 1
+                                AnneeEXT = ColonneTitre + 1
                             ElseIf TitreColonne.Contains("page") Then
-                                PageExt = IT1 + 1
+                                PageExt = ColonneTitre + 1
                             ElseIf TitreColonne.Contains("rangée") Or TitreColonne.Contains("rangee") Then
-                                RanExt = IT1 + 1
+                                RanExt = ColonneTitre + 1
                             ElseIf TitreColonne.Contains("position") Then
-                                PosiExt = IT1 + 1
+                                PosiExt = ColonneTitre + 1
                             ElseIf TitreColonne.Contains("devise") Then
-                                DeviseExt = IT1 + 1
+                                DeviseExt = ColonneTitre + 1
                             Else
                                 If LIBELLE_CATEGORIE = "" Then
-                                    If TitreColonne.Contains("categorie") Or TitreColonne.Contains("catégorie") Then CategorieExt = IT1 + 1 : GoTo ctn
+                                    If TitreColonne.Contains("categorie") Or TitreColonne.Contains("catégorie") Then CategorieExt = ColonneTitre + 1 : GoTo ctn
                                 Else
-                                    If TitreColonne.Contains(LCase(LIBELLE_CATEGORIE)) Then CategorieExt = IT1 + 1 : GoTo ctn
+                                    If TitreColonne.Contains(LCase(LIBELLE_CATEGORIE)) Then CategorieExt = ColonneTitre + 1 : GoTo ctn
                                 End If
                                 If LIBELLE_EPOQUE = "" Then
-                                    If TitreColonne.Contains("epoque") Or TitreColonne.Contains("époque") Then EpoqueExt = IT1 + 1 : GoTo ctn
+                                    If TitreColonne.Contains("epoque") Or TitreColonne.Contains("époque") Then EpoqueExt = ColonneTitre + 1 : GoTo ctn
                                 Else
-                                    If TitreColonne.Contains(LCase(LIBELLE_EPOQUE)) Then EpoqueExt = IT1 + 1 : GoTo ctn
+                                    If TitreColonne.Contains(LCase(LIBELLE_EPOQUE)) Then EpoqueExt = ColonneTitre + 1 : GoTo ctn
                                 End If
                                 If TitreColonne.Contains("val. estimée") Or
                                    TitreColonne.Contains("val estimée") Or
                                    TitreColonne.Contains("valeur estimée") Then
-                                    ValESTEXT = IT1 + 1
+                                    ValESTEXT = ColonneTitre + 1
                                 ElseIf TitreColonne.Contains("prix achat") Or
                                        TitreColonne.Contains("prix d'achat") Then
-                                    PrixEXT = IT1 + 1
+                                    PrixEXT = ColonneTitre + 1
                                 Else
                                     If LIBELLE_POID = "" Then
-                                        If TitreColonne.Contains("poids") Then PoidExt = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains("poids") Then PoidExt = ColonneTitre + 1 : GoTo ctn
                                     Else
-                                        If TitreColonne.Contains(LCase(LIBELLE_POID)) Then PoidExt = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains(LCase(LIBELLE_POID)) Then PoidExt = ColonneTitre + 1 : GoTo ctn
                                     End If
                                     If LIBELLE_LIEU = "" Then
-                                        If TitreColonne.Contains("lieu") Then LieuEXT = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains("lieu") Then LieuEXT = ColonneTitre + 1 : GoTo ctn
                                     Else
-                                        If TitreColonne.Contains(LCase(LIBELLE_LIEU)) Then LieuEXT = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains(LCase(LIBELLE_LIEU)) Then LieuEXT = ColonneTitre + 1 : GoTo ctn
                                     End If
                                     If LIBELLE_GRAVEUR = "" Then
-                                        If TitreColonne.Contains("graveur") Then GraveurEXt = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains("graveur") Then GraveurEXt = ColonneTitre + 1 : GoTo ctn
                                     Else
-                                        If TitreColonne.Contains(LCase(LIBELLE_GRAVEUR)) Then GraveurEXt = IT1 + 1 : GoTo ctn
+                                        If TitreColonne.Contains(LCase(LIBELLE_GRAVEUR)) Then GraveurEXt = ColonneTitre + 1 : GoTo ctn
                                     End If
                                     If TitreColonne.Contains("diametre") Or TitreColonne.Contains("diamètre") Then
-                                        Diamètreext = IT1 + 1
+                                        Diamètreext = ColonneTitre + 1
                                     ElseIf TitreColonne.Contains("tirage") Then
-                                        TirageEXT = IT1 + 1
+                                        TirageEXT = ColonneTitre + 1
                                     Else
                                         If LIBELLE_PARTICULARITE = "" Then
-                                            If TitreColonne.Contains("particularite") Or TitreColonne.Contains("particularité") Then ParticulariteExt = IT1 + 1 : GoTo ctn
+                                            If TitreColonne.Contains("particularite") Or TitreColonne.Contains("particularité") Then ParticulariteExt = ColonneTitre + 1 : GoTo ctn
                                         Else
-                                            If TitreColonne.Contains(LCase(LIBELLE_PARTICULARITE)) Then ParticulariteExt = IT1 + 1 : GoTo ctn
+                                            If TitreColonne.Contains(LCase(LIBELLE_PARTICULARITE)) Then ParticulariteExt = ColonneTitre + 1 : GoTo ctn
                                         End If
                                         If TitreColonne.Contains("atelier") Then
-                                            AtelierEXT = IT1 + 1
+                                            AtelierEXT = ColonneTitre + 1
                                         ElseIf TitreColonne.Contains("qté") Or
                                                TitreColonne.Contains("quantite") Or
                                                TitreColonne.Contains("quantité") Then
-                                            quantite = IT1 + 1
+                                            QuantiteExt = ColonneTitre + 1
                                         Else
                                             If LIBELLE_PERSO = "" Then
-                                                If TitreColonne.Contains("personnalisé") Then PersoEXT = IT1 + 1
+                                                If TitreColonne.Contains("personnalisé") Then PersoEXT = ColonneTitre + 1
                                             Else
-                                                If TitreColonne.Contains(LCase(LIBELLE_PERSO)) Then PersoEXT = IT1 + 1
+                                                If TitreColonne.Contains(LCase(LIBELLE_PERSO)) Then PersoEXT = ColonneTitre + 1
                                             End If
                                         End If
                                     End If
@@ -315,27 +297,27 @@ Partial Public Class Accueil
                         End If
                     End If
 ctn:
-                    IT1 = IT1 + 1
+                    ColonneTitre = ColonneTitre + 1
                 Loop
 
-                ' Only these columns make a row a valid title row. LienExt, i7, ClasseurExt,
+                ' Only these columns make a row a valid title row. LienExt, CommentExt, ClasseurExt,
                 ' DateEXT, AnneeEXT, PageExt, RanExt, PosiExt, ValESTEXT, PrixEXT, PoidExt,
-                ' quantite and PersoEXT are read when present but do not count here.
-                If Not (i2 = 0 And i3 = 0 And i4 = 0 And i6 = 0 And DeviseExt = 0 And CategorieExt = 0 And EpoqueExt = 0 And LieuEXT = 0 And GraveurEXt = 0 And Diamètreext = 0 And TirageEXT = 0 And ParticulariteExt = 0 And AtelierEXT = 0) Then
+                ' QuantiteExt and PersoEXT are read when present but do not count here.
+                If Not (ValFacialeExt = 0 And PaysExt = 0 And MatiereExt = 0 And EtatExt = 0 And DeviseExt = 0 And CategorieExt = 0 And EpoqueExt = 0 And LieuEXT = 0 And GraveurEXt = 0 And Diamètreext = 0 And TirageEXT = 0 And ParticulariteExt = 0 And AtelierEXT = 0) Then
                     ' Sometimes the first row holds exactly one filled cell in columns B to F and
                     ' the second row holds more. The first row is then taken as a caption above
                     ' the table, even if it matched a keyword, and the second row is tried as the
                     ' title row. LigneTitre therefore ends as 0 or 1.
-                    If Not (Ncol = 1 And nLigneT1 = 1 And nLigneT2 > 1) Then
-                        LigneTitre = Ncol - 1
+                    If Not (LigneCandidate = 1 And nLigneT1 = 1 And nLigneT2 > 1) Then
+                        LigneTitre = LigneCandidate - 1
                         Exit Do
                     End If
                 End If
-                Ncol = Ncol + 1
-            Loop While Ncol <= 2
+                LigneCandidate = LigneCandidate + 1
+            Loop While LigneCandidate <= 2
 
             Dim NbEnreg As Integer?
-            Dim LimitAPU As Integer
+            Dim DernierSeq As Integer
 
             NbEnreg = MonnaieTableAdapter.CountCollecType(NOM_COLLEC_COURANTE)
 
@@ -357,18 +339,18 @@ ctn:
                 End Try
             End If
             Try
-                ' LimitAPU is the base for record numbers. Row LigneDeb gets IPL = LimitAPU +
-                ' LigneDeb - 1, so with LimitAPU 40 the first imported row is numbered 41. If the
+                ' DernierSeq is the base for record numbers. Row LigneDeb gets NumFiche = DernierSeq +
+                ' LigneDeb - 1, so with DernierSeq 40 the first imported row is numbered 41. If the
                 ' query fails, numbering starts at 1.
-                LimitAPU = MonnaieTableAdapter.ScalarQuery(NOM_COLLEC_COURANTE)
+                DernierSeq = MonnaieTableAdapter.ScalarQuery(NOM_COLLEC_COURANTE)
             Catch ex As Exception
-                LimitAPU = 0
+                DernierSeq = 0
             End Try
 
             ProgressionImport.Show()
             ProgressionImport.Lb.Text = "Initialisation en cours - Veuillez patienter SVP"
             ProgressionImport.LabelPourcent.Text = "0 %"
-            If Not (i2 = 0 And i3 = 0 And i4 = 0 And i6 = 0 And DeviseExt = 0 And CategorieExt = 0 And EpoqueExt = 0 And LieuEXT = 0 And GraveurEXt = 0 And Diamètreext = 0 And TirageEXT = 0 And ParticulariteExt = 0 And AtelierEXT = 0) Then
+            If Not (ValFacialeExt = 0 And PaysExt = 0 And MatiereExt = 0 And EtatExt = 0 And DeviseExt = 0 And CategorieExt = 0 And EpoqueExt = 0 And LieuEXT = 0 And GraveurEXt = 0 And Diamètreext = 0 And TirageEXT = 0 And ParticulariteExt = 0 And AtelierEXT = 0) Then
                 Dim Limi As Integer = 0
                 LigneDeb = 2
 
@@ -379,14 +361,14 @@ ctn:
                 ' and data on indexes 1 to 10, the first blank is index 11, reached at LigneDeb
                 ' 12, so Limi is 12.
                 Do
-                    strpartiedecollection = Trim(oSheet2.getcellbyposition(0, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb - 1 + LigneTitre).String)
-                    If strpartiedecollection = "" Then
-                        str2 = Trim(oSheet2.getcellbyposition(0, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + LigneTitre).String)
-                        If str2 = "" Then
-                            str3 = Trim(oSheet2.getcellbyposition(0, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + 1 + LigneTitre).String)
-                            If str3 = "" Then
-                                str4 = Trim(oSheet2.getcellbyposition(0, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + 2 + LigneTitre).String)
-                                If str4 = "" Then Limi = LigneDeb + LigneTitre : Exit Do
+                    TexteLigne1 = Trim(oSheet2.getcellbyposition(0, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb - 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb - 1 + LigneTitre).String)
+                    If TexteLigne1 = "" Then
+                        TexteLigne2 = Trim(oSheet2.getcellbyposition(0, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + LigneTitre).String)
+                        If TexteLigne2 = "" Then
+                            TexteLigne3 = Trim(oSheet2.getcellbyposition(0, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + 1 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + 1 + LigneTitre).String)
+                            If TexteLigne3 = "" Then
+                                TexteLigne4 = Trim(oSheet2.getcellbyposition(0, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(1, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(2, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(3, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(4, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(5, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(6, LigneDeb + 2 + LigneTitre).String) & Trim(oSheet2.getcellbyposition(7, LigneDeb + 2 + LigneTitre).String)
+                                If TexteLigne4 = "" Then Limi = LigneDeb + LigneTitre : Exit Do
                             End If
                         End If
                     End If
@@ -435,18 +417,18 @@ ctn:
 
                     End If
 
-                    IPL = LimitAPU + (LigneDeb - 1)
+                    NumFiche = DernierSeq + (LigneDeb - 1)
                     ' Each value is trimmed and cut to the MaxLength of the matching form control,
                     ' so imported text keeps the same length limits as typed entries. Values bound
                     ' for the lookup lists also pass through RemplacerCrochet and lose every "^".
                     If ParticulariteExt > 0 Then STRPARTICULARITE = Trim(oSheet2.getcellbyposition(ParticulariteExt - 1, LigneDeb + LigneTitre - 1).String) : STRPARTICULARITE = Mid(STRPARTICULARITE, 1, TextBoxParticularite.MaxLength)
-                    If i3 > 0 Then MonPays = Trim(oSheet2.getcellbyposition(i3 - 1, LigneDeb + LigneTitre - 1).String) : MonPays = RemplacerCrochet(MonPays) : MonPays = Replace(MonPays, "^", "") : MonPays = Mid(MonPays, 1, PaysComboBox.MaxLength)
+                    If PaysExt > 0 Then MonPays = Trim(oSheet2.getcellbyposition(PaysExt - 1, LigneDeb + LigneTitre - 1).String) : MonPays = RemplacerCrochet(MonPays) : MonPays = Replace(MonPays, "^", "") : MonPays = Mid(MonPays, 1, PaysComboBox.MaxLength)
                     If CategorieExt > 0 Then STRCATEGORIE = Trim(oSheet2.getcellbyposition(CategorieExt - 1, LigneDeb + LigneTitre - 1).String) : STRCATEGORIE = RemplacerCrochet(STRCATEGORIE) : STRCATEGORIE = Replace(STRCATEGORIE, "^", "") : STRCATEGORIE = Mid(STRCATEGORIE, 1, ComboBoxCategorie.MaxLength)
-                    If i4 > 0 Then STRMATIERE = Trim(oSheet2.getcellbyposition(i4 - 1, LigneDeb + LigneTitre - 1).String) : STRMATIERE = RemplacerCrochet(STRMATIERE) : STRMATIERE = Replace(STRMATIERE, "^", "") : STRMATIERE = Mid(STRMATIERE, 1, MatièreComboBox.MaxLength)
-                    If i6 > 0 Then STRETAT = Trim(oSheet2.getcellbyposition(i6 - 1, LigneDeb + LigneTitre - 1).String) : STRETAT = RemplacerCrochet(STRETAT) : STRETAT = Replace(STRETAT, "^", "") : STRETAT = Mid(STRETAT, 1, ComboBoxEtat.MaxLength)
-                    If i7 > 0 Then STRCOMMENT = Trim(oSheet2.getcellbyposition(i7 - 1, LigneDeb + LigneTitre - 1).String) : STRCOMMENT = Mid(STRCOMMENT, 1, NotesTextBox.MaxLength)
+                    If MatiereExt > 0 Then STRMATIERE = Trim(oSheet2.getcellbyposition(MatiereExt - 1, LigneDeb + LigneTitre - 1).String) : STRMATIERE = RemplacerCrochet(STRMATIERE) : STRMATIERE = Replace(STRMATIERE, "^", "") : STRMATIERE = Mid(STRMATIERE, 1, MatièreComboBox.MaxLength)
+                    If EtatExt > 0 Then STRETAT = Trim(oSheet2.getcellbyposition(EtatExt - 1, LigneDeb + LigneTitre - 1).String) : STRETAT = RemplacerCrochet(STRETAT) : STRETAT = Replace(STRETAT, "^", "") : STRETAT = Mid(STRETAT, 1, ComboBoxEtat.MaxLength)
+                    If CommentExt > 0 Then STRCOMMENT = Trim(oSheet2.getcellbyposition(CommentExt - 1, LigneDeb + LigneTitre - 1).String) : STRCOMMENT = Mid(STRCOMMENT, 1, NotesTextBox.MaxLength)
                     If TirageEXT > 0 Then STRTIRAGE = Trim(oSheet2.getcellbyposition(TirageEXT - 1, LigneDeb + LigneTitre - 1).String) : STRTIRAGE = Mid(STRTIRAGE, 1, txtboxNbTirages.MaxLength)
-                    If i2 > 0 Then STRVALFACIALE = Trim(oSheet2.getcellbyposition(i2 - 1, LigneDeb + LigneTitre - 1).String) : STRVALFACIALE = Mid(STRVALFACIALE, 1, Valeur_facialeTextBox.MaxLength)
+                    If ValFacialeExt > 0 Then STRVALFACIALE = Trim(oSheet2.getcellbyposition(ValFacialeExt - 1, LigneDeb + LigneTitre - 1).String) : STRVALFACIALE = Mid(STRVALFACIALE, 1, Valeur_facialeTextBox.MaxLength)
                     ' Periods are stored in the Couleur list and limited by the length of
                     ' CouleurComboBox.
                     If EpoqueExt > 0 Then STREPOQUE = Trim(oSheet2.getcellbyposition(EpoqueExt - 1, LigneDeb + LigneTitre - 1).String) : STREPOQUE = RemplacerCrochet(STREPOQUE) : STREPOQUE = Replace(STREPOQUE, "^", "") : STREPOQUE = Mid(STREPOQUE, 1, CouleurComboBox.MaxLength)
@@ -467,11 +449,9 @@ ctn:
                     If LienExt > 0 Then strLien = Trim(oSheet2.getcellbyposition(LienExt - 1, LigneDeb + LigneTitre - 1).String) : strLien = Mid(strLien, 1, TextBoxLien.MaxLength)
                     If GraveurEXt > 0 Then STRGRAVEUR = Trim(oSheet2.getcellbyposition(GraveurEXt - 1, LigneDeb + LigneTitre - 1).String) : STRGRAVEUR = Mid(STRGRAVEUR, 1, TextBoxGraveur.MaxLength)
                     If DeviseExt > 0 Then MonDevise = Trim(oSheet2.getcellbyposition(DeviseExt - 1, LigneDeb + LigneTitre - 1).String) : MonDevise = RemplacerCrochet(MonDevise) : MonDevise = Replace(MonDevise, "^", "") : MonDevise = Mid(MonDevise, 1, DevisesComboBox.MaxLength)
-                    ' Page, row and position values are held in Nquantite, Periode and Valeurf and
-                    ' passed to the insert in that order.
-                    If PageExt > 0 Then Nquantite = Trim(oSheet2.getcellbyposition(PageExt - 1, LigneDeb + LigneTitre - 1).String) : Nquantite = Mid(Nquantite, 1, TxtBoxPage.MaxLength)
-                    If RanExt > 0 Then Periode = Trim(oSheet2.getcellbyposition(RanExt - 1, LigneDeb + LigneTitre - 1).String) : Periode = Mid(Periode, 1, txtboxRangee.MaxLength)
-                    If PosiExt > 0 Then Valeurf = Trim(Trim(oSheet2.getcellbyposition(PosiExt - 1, LigneDeb + LigneTitre - 1).String)) : Valeurf = Mid(Valeurf, 1, txtBoxPosition.MaxLength)
+                    If PageExt > 0 Then strpages = Trim(oSheet2.getcellbyposition(PageExt - 1, LigneDeb + LigneTitre - 1).String) : strpages = Mid(strpages, 1, TxtBoxPage.MaxLength)
+                    If RanExt > 0 Then STRRANGEES = Trim(oSheet2.getcellbyposition(RanExt - 1, LigneDeb + LigneTitre - 1).String) : STRRANGEES = Mid(STRRANGEES, 1, txtboxRangee.MaxLength)
+                    If PosiExt > 0 Then STRPOSITION = Trim(oSheet2.getcellbyposition(PosiExt - 1, LigneDeb + LigneTitre - 1).String) : STRPOSITION = Mid(STRPOSITION, 1, txtBoxPosition.MaxLength)
                     ' The ValESTEXT and PrixEXT values are cut to a fixed 10 characters, not to a
                     ' control's length.
                     If ValESTEXT > 0 Then STRVALESTIME = Trim(oSheet2.getcellbyposition(ValESTEXT - 1, LigneDeb + LigneTitre - 1).String) : STRVALESTIME = Mid(STRVALESTIME, 1, 10)
@@ -482,9 +462,9 @@ ctn:
                     ' Val reads the leading number, so "3 pièces" gives 3 and an empty or
                     ' non-numeric cell gives 0. A number too large for Integer makes CInt throw,
                     ' and QTE falls back to 1. Without a quantity column QTE stays 1.
-                    If quantite > 0 Then
+                    If QuantiteExt > 0 Then
                         Try
-                            QTE = CInt(Val(Trim(oSheet2.getcellbyposition(quantite - 1, LigneDeb + LigneTitre - 1).String)))
+                            QTE = CInt(Val(Trim(oSheet2.getcellbyposition(QuantiteExt - 1, LigneDeb + LigneTitre - 1).String)))
                         Catch ex As Exception
                             QTE = 1
                         End Try
@@ -551,7 +531,7 @@ ctn:
                         cmd2.CommandText = "SELECT * FROM Couleur where Couleur like ?;"
                         Dim REnr As OleDbDataReader = cmd2.ExecuteReader()
                         If Not REnr.HasRows Then
-                            NexEpoque = True
+                            NewEpoque = True
                             REnr.Close()
                             cmd2.CommandText = "INSERT INTO Couleur (Couleur) VALUES (?)"
                             cmd2.ExecuteNonQuery()
@@ -595,8 +575,8 @@ ctn:
 
                     ProgressionImport.Show()
                     ProgressionImport.ProgressBar1.Value = ((LigneDeb - 2) / (Limi - LigneTitre - 2)) * 100
-                    ProgressionImport.Lb.Text = Trim((LigneDeb - 2).ToString) & " lignes importées sur " & (Limi - LigneTitre - 2).ToString()
-                    ProgressionImport.LabelPourcent.Text = System.Math.Round(CDbl((LigneDeb - 2) / (Limi - LigneTitre - 2)) * 100).ToString & " %"
+                    ProgressionImport.Lb.Text = (LigneDeb - 2).ToString & " lignes importées sur " & (Limi - LigneTitre - 2).ToString()
+                    ProgressionImport.LabelPourcent.Text = System.Math.Round(((LigneDeb - 2) / (Limi - LigneTitre - 2)) * 100).ToString & " %"
 
                     ProgressionImport.Select()
                     ProgressionImport.Refresh()
@@ -606,15 +586,13 @@ ctn:
                         ' STRDATE holds the date as text and is converted back with CDate. A row
                         ' without a date goes through the second query, which takes no date.
                         If STRDATE <> "" Then
-                            MonnaieTableAdapter.InsertDepuisExcel_1(IPL, NOM_COLLEC_COURANTE, MonPays, MonDevise, STRCATEGORIE, STREPOQUE, STRMATIERE, STRETAT, STRVALFACIALE, STRANNEE, STRVALESTIME, STRPRIX, STRPOID, STRLIEU, STRGRAVEUR, STRDIAMETRE, STRTIRAGE, STRPARTICULARITE, STRATELIER, STRCLASSEUR, Nquantite, Periode, Valeurf, STRCOMMENT, strLien, QTE, CInt(DISPO), STRPERSO, CDate(STRDATE))
+                            MonnaieTableAdapter.InsertDepuisExcel_1(NumFiche, NOM_COLLEC_COURANTE, MonPays, MonDevise, STRCATEGORIE, STREPOQUE, STRMATIERE, STRETAT, STRVALFACIALE, STRANNEE, STRVALESTIME, STRPRIX, STRPOID, STRLIEU, STRGRAVEUR, STRDIAMETRE, STRTIRAGE, STRPARTICULARITE, STRATELIER, STRCLASSEUR, strpages, STRRANGEES, STRPOSITION, STRCOMMENT, strLien, QTE, CInt(DISPO), STRPERSO, CDate(STRDATE))
                         Else
-                            MonnaieTableAdapter.InsertDepuisExcel_2_SansDate(IPL, NOM_COLLEC_COURANTE, MonPays, MonDevise, STRCATEGORIE, STREPOQUE, STRMATIERE, STRETAT, STRVALFACIALE, STRANNEE, STRVALESTIME, STRPRIX, STRPOID, STRLIEU, STRGRAVEUR, STRDIAMETRE, STRTIRAGE, STRPARTICULARITE, STRATELIER, STRCLASSEUR, Nquantite, Periode, Valeurf, STRCOMMENT, strLien, QTE, CInt(DISPO), STRPERSO)
+                            MonnaieTableAdapter.InsertDepuisExcel_2_SansDate(NumFiche, NOM_COLLEC_COURANTE, MonPays, MonDevise, STRCATEGORIE, STREPOQUE, STRMATIERE, STRETAT, STRVALFACIALE, STRANNEE, STRVALESTIME, STRPRIX, STRPOID, STRLIEU, STRGRAVEUR, STRDIAMETRE, STRTIRAGE, STRPARTICULARITE, STRATELIER, STRCLASSEUR, strpages, STRRANGEES, STRPOSITION, STRCOMMENT, strLien, QTE, CInt(DISPO), STRPERSO)
                         End If
 
-                        DejaverEx = True
                     Catch ex As Exception
-                        Dejaver = Dejaver + 1
-                        DejaverEx = False
+                        NbLignesRefusees = NbLignesRefusees + 1
                     End Try
                 End While
             Else
@@ -628,7 +606,7 @@ ctn:
             If NewPays Then RafraichirListePays()
             If NewDevise Then RafraichirListeDevises()
             If NewCategorie Then RafraichirListeCategorie()
-            If NexEpoque Then RafraichirListeEpoque()
+            If NewEpoque Then RafraichirListeEpoque()
             If NewMatiere Then RafraichirListeMatiere()
             If NewCondition Then RafraichirListeCondition()
             Try
@@ -641,7 +619,7 @@ ctn:
 
             ' The closing message counts the rows attempted minus the failed inserts, and appears
             ' only when that is above zero.
-            If (LigneDeb - 2 - Dejaver) > 0 Then AfficherTout(True) : MsgBox(Str(LigneDeb - 2 - Dejaver) & " ligne(s) importée(s) avec succès")
+            If (LigneDeb - 2 - NbLignesRefusees) > 0 Then AfficherTout(True) : MsgBox(Str(LigneDeb - 2 - NbLignesRefusees) & " ligne(s) importée(s) avec succès")
         End If
         conn.Close()
     End Sub
