@@ -163,7 +163,7 @@ Namespace MonnaieDBDataSetTableAdapters
         End Function
 
         Private Shared Function ParametresRecherche(ByVal COL_TYPE As String, ByVal valeurs() As String) As Object()
-            Return New Object() {COL_TYPE}.Concat(valeurs.Select(Function(v) CObj("%" & v & "%"))).ToArray()
+            Return New Object() {COL_TYPE}.Concat(valeurs.Select(Function(v) "%" & v & "%")).ToArray()
         End Function
 
     End Class

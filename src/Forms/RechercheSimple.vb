@@ -31,7 +31,7 @@ Public Class RechercheSimple
     ''' </summary>
     Shared Function Demander(ByVal colonnes As List(Of DataGridViewColumn), ByRef champ As String, ByRef valeur As String) As Boolean
         Using d As New RechercheSimple
-            d.ComboBoxChamp.Items.AddRange(colonnes.Select(Function(c) CObj(c.HeaderText)).ToArray())
+            d.ComboBoxChamp.Items.AddRange(colonnes.Select(Function(c) c.HeaderText).ToArray())
             d.ComboBoxChamp.SelectedIndex = 0
             If d.ShowDialog() <> DialogResult.OK OrElse Trim(d.TextBoxValeur.Text) = "" Then Return False
             champ = colonnes(d.ComboBoxChamp.SelectedIndex).DataPropertyName
